@@ -1,7 +1,7 @@
-Imports MailEnable.Enterprise.Common
+Imports CylaTia.Enterprise.Common
 
-Imports MEWMSystem = MailEnable.Enterprise.System
-Imports MEASPAdmin = MailEnable.Administration
+Imports MEWMSystem = CylaTia.Enterprise.System
+Imports MEASPAdmin = CylaTia.Administration
 
 Namespace ASP
 ''' <summary>
@@ -9,7 +9,7 @@ Namespace ASP
 ''' theme to the scripts instead of account values.
 ''' </summary>
 Public Class mondo_lang_sys_forms_statistics_aspx
-    Inherits MailEnable.Clients.WebMail.Mondo.Statistics
+    Inherits CylaTia.Clients.WebMail.Mondo.Statistics
     Implements System.Web.SessionState.IRequiresSessionState
 
     Private Shared __initialized As Boolean

@@ -1,6 +1,6 @@
-Imports MailEnable.Enterprise
-Imports MailEnable.Enterprise.Common
-Imports MEASPAdmin = MailEnable.Administration
+Imports CylaTia.Enterprise
+Imports CylaTia.Enterprise.Common
+Imports MEASPAdmin = CylaTia.Administration
 
 Namespace ASP
 ''' <summary>
@@ -8,7 +8,7 @@ Namespace ASP
 ''' and session account values written between its segments.
 ''' </summary>
 Public Class mondo_lang_sys_forms_summary_aspx
-    Inherits MailEnable.Clients.WebMail.Mondo.Summary
+    Inherits CylaTia.Clients.WebMail.Mondo.Summary
     Implements System.Web.SessionState.IRequiresSessionState
 
     Private Shared __initialized As Boolean

@@ -49,9 +49,9 @@ Namespace ASP
         '''<summary>
         '''ApplicationInstance property.
         '''</summary>
-        Protected Overloads ReadOnly Property ApplicationInstance() As Global.global_asax
+        Protected Overloads ReadOnly Property ApplicationInstance() As Global.ASP.global_asax
             Get
-                Return CType(MyBase.ApplicationInstance, Global.global_asax)
+                Return CType(Me.Context.ApplicationInstance, Global.ASP.global_asax)
             End Get
         End Property
 

@@ -1,0 +1,37 @@
+Namespace CylaTia.Clients.WebMail
+    Public Class Advanced
+        Inherits CylaTia.Clients.WebMail.WebMailPage
+
+        Protected Head1 As System.Web.UI.HtmlControls.HtmlHead
+        Protected SpamFilteringFrameHeader As ASP.mondo_lang_controls_uscpageborder_start_ascx
+        Protected SpamFilteringFrameFooter As ASP.mondo_lang_controls_uscpageborder_end_ascx
+        Protected MailboxFilteringFrameHeader As ASP.mondo_lang_controls_uscpageborder_start_ascx
+        Protected MailboxFilteringFrameFooter As ASP.mondo_lang_controls_uscpageborder_end_ascx
+        Protected MailboxFilteringPropertiesFrameHeader As ASP.mondo_lang_controls_uscpageborder_start_ascx
+        Protected MailboxFilteringPropertiesFrameFooter As ASP.mondo_lang_controls_uscpageborder_end_ascx
+        Protected POPRetrievalAccountsFrameHeader As ASP.mondo_lang_controls_uscpageborder_start_ascx
+        Protected POPRetrievalAccountsFrameFooter As ASP.mondo_lang_controls_uscpageborder_end_ascx
+        Protected POPRetrievalPropertiesFrameHeader As ASP.mondo_lang_controls_uscpageborder_start_ascx
+        Protected POPRetrievalPropertiesFrameFooter As ASP.mondo_lang_controls_uscpageborder_end_ascx
+        Protected SyncMLDevicesFrameHeader As ASP.mondo_lang_controls_uscpageborder_start_ascx
+        Protected SyncMLDevicesFrameFooter As ASP.mondo_lang_controls_uscpageborder_end_ascx
+        Protected ActiveSyncDevicesFrameHeader As ASP.mondo_lang_controls_uscpageborder_start_ascx
+        Protected ActiveSyncDevicesFrameFooter As ASP.mondo_lang_controls_uscpageborder_end_ascx
+        Protected DeviceDetectionFrameHeader As ASP.mondo_lang_controls_uscpageborder_start_ascx
+        Protected DeviceDetectionFrameFooter As ASP.mondo_lang_controls_uscpageborder_end_ascx
+        Protected ImportFrameHeader As ASP.mondo_lang_controls_uscpageborder_start_ascx
+        Protected ImportFrameFooter As ASP.mondo_lang_controls_uscpageborder_end_ascx
+        Protected defaultCardDAVURL As String
+        Protected defaultCalDAVURL As String
+        Protected defaultIMAPPort As String
+        Protected defaultIMAPSSL As String
+
+        Protected Function AllowImport() As Boolean
+            Throw New NotImplementedException()
+        End Function
+
+        Protected Function ShowEASManagement() As Boolean
+            Throw New NotImplementedException()
+        End Function
+    End Class
+End Namespace

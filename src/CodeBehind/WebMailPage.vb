@@ -1,0 +1,48 @@
+Imports CylaTia.Store
+
+Namespace CylaTia.Clients.WebMail
+    ''' <summary>
+    ''' What the options pages' code-behind classes share: the controls every page builds, the
+    ''' signed-in mailbox and the mail server's settings, read on each request.
+    ''' </summary>
+    Public Class WebMailPage
+        Inherits System.Web.UI.Page
+
+        Protected uscToken As ASP.mondo_lang_controls_usclanguagetoken_ascx
+        Protected UscStyleHeader1 As ASP.mondo_lang_controls_uscstyleheader_ascx
+        Protected ScriptsInclude As ASP.mondo_lang_controls_scriptsinclude_ascx
+
+        Protected ReadOnly Property Mailbox As String
+            Get
+                Return CStr(Session("AUTH_USERNAME"))
+            End Get
+        End Property
+
+        Protected ReadOnly Property Postoffice As String
+            Get
+                Return CStr(Session("AUTH_ACCOUNT"))
+            End Get
+        End Property
+
+        Protected Function MailboxSetting(name As String) As String
+            Return MailServer.MailboxSetting(Postoffice, Mailbox, name)
+        End Function
+
+        ''' <summary>A system setting is on unless it is empty, "0" or "false".</summary>
+        Protected Shared Function SettingEnabled(name As String) As Boolean
+            Dim value As String = MailServer.SystemSetting(name)
+            Return value <> "" AndAlso value <> "0" AndAlso Not value.Equals("false", StringComparison.OrdinalIgnoreCase)
+        End Function
+
+        ''' <summary>The session's theme, as set at sign-in.</summary>
+        Protected Function GetCurrentTheme() As String
+            Return CStr(Session("THEME"))
+        End Function
+
+        ''' <summary>Writes the hidden field that carries the session's validation token with the form.</summary>
+        Protected Sub WriteFormValidationField()
+            Response.Write("<input type=""hidden"" name=""ME_VALIDATIONTOKEN"" value=""" & HttpUtility.HtmlAttributeEncode(CStr(Session("ME_VALIDATIONTOKEN"))) & """ />")
+        End Sub
+
+    End Class
+End Namespace

@@ -1,0 +1,5 @@
+Namespace CylaTia.SessionValidation
+    Public Enum ArgumentShape
+        None
+    End Enum
+End Namespace

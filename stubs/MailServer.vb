@@ -1,0 +1,62 @@
+' Stand-in for the mail server: its store and its system settings. The real server is not part of
+' these files, so the store is read from plain files in the folder that the site's configuration
+' names (appSettings "MailServerFolder"), on every call, so that a changed file shows on the next
+' request:
+'   system.txt                       name=value system settings
+'   hosts.txt                        host name=post office
+'   <post office>/<mailbox>/settings.txt     name=value mailbox settings
+'   <post office>/<mailbox>/<list>.txt       one entry a line (addresses, contacts, activity...)
+Imports System.IO
+
+Namespace CylaTia.Store
+    Public Module MailServer
+
+        Public Function Folder() As String
+            Dim configured As String = System.Configuration.ConfigurationManager.AppSettings("MailServerFolder")
+            If System.Web.Hosting.HostingEnvironment.IsHosted Then
+                Return Path.Combine(System.Web.Hosting.HostingEnvironment.ApplicationPhysicalPath, configured)
+            End If
+            Return configured
+        End Function
+
+        ''' <summary>The name=value pairs of a file; a missing file has none.</summary>
+        Public Function ReadValues(fileName As String) As Dictionary(Of String, String)
+            Dim values As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+            For Each line As String In ReadList(fileName)
+                Dim separator As Integer = line.IndexOf("="c)
+                If separator > 0 Then values(line.Substring(0, separator).Trim()) = line.Substring(separator + 1).Trim()
+            Next
+            Return values
+        End Function
+
+        ''' <summary>The non-empty lines of a file under the folder; a missing file has none.</summary>
+        Public Function ReadList(fileName As String) As String()
+            Dim fullName As String = Path.Combine(Folder(), fileName)
+            If Not File.Exists(fullName) Then Return New String() {}
+            Return File.ReadAllLines(fullName).Where(Function(line) line.Trim() <> "").ToArray()
+        End Function
+
+        Public Function SystemSetting(name As String) As String
+            Dim value As String = Nothing
+            ReadValues("system.txt").TryGetValue(name, value)
+            Return If(value, "")
+        End Function
+
+        Public Function PostofficeForHost(hostName As String) As String
+            Dim value As String = Nothing
+            ReadValues("hosts.txt").TryGetValue(hostName, value)
+            Return If(value, "")
+        End Function
+
+        Public Function MailboxSetting(postoffice As String, mailbox As String, name As String) As String
+            Dim value As String = Nothing
+            ReadValues(Path.Combine(postoffice, mailbox, "settings.txt")).TryGetValue(name, value)
+            Return If(value, "")
+        End Function
+
+        Public Function MailboxList(postoffice As String, mailbox As String, name As String) As String()
+            Return ReadList(Path.Combine(postoffice, mailbox, name & ".txt"))
+        End Function
+
+    End Module
+End Namespace
