@@ -100,7 +100,7 @@ Namespace ASP
             parameterContainer.Controls(1).RenderControl(__w)
             __w.Write(vbCrLf & "    ")
             parameterContainer.Controls(2).RenderControl(__w)
-            Me.WriteUTF8ResourceString(__w, 203678, 31, True)
+            Me.WriteUTF8ResourceString(__w, 217193, 13546, True)
         End Sub
 
         <DebuggerNonUserCode()>
