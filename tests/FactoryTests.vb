@@ -1,10 +1,6 @@
 Imports System.Reflection
 
-<Collection("Site")>
 Public Class FactoryTests
-
-    Public Sub New(site As Site)
-    End Sub
 
     <Fact>
     Public Sub EachCreateMethodReturnsANewPageOfItsType()
