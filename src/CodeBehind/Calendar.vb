@@ -12,8 +12,34 @@ Namespace CylaTia.Clients.WebMail
         Protected UscPageBorder_Start1 As ASP.mondo_lang_controls_uscpageborder_start_ascx
         Protected uscPageBorder_End2 As ASP.mondo_lang_controls_uscpageborder_end_ascx
         Protected generalform As System.Web.UI.HtmlControls.HtmlForm
+
+        ''' <summary>Whether the mailbox may change its calendar settings (system setting).</summary>
         Protected Function AllowCalendarOptionEditing() As Boolean
-            Throw New NotImplementedException()
+            Return SettingEnabled("AllowCalendarOptionEditing")
         End Function
+
+        ''' <summary>
+        ''' Fills the work week's first and last day (the days of the week in the session's
+        ''' language) and the default view, each with the mailbox's current value selected.
+        ''' </summary>
+        Protected Overrides Sub OnLoad(e As EventArgs)
+            MyBase.OnLoad(e)
+            Dim dayNames As String() = Globalization.CultureInfo.GetCultureInfo(CStr(Session("LANGUAGE"))).DateTimeFormat.DayNames
+            For day As Integer = 0 To 6
+                dlStartWorkDay.Items.Add(New System.Web.UI.WebControls.ListItem(dayNames(day), day.ToString()))
+                dlEndWorkDay.Items.Add(New System.Web.UI.WebControls.ListItem(dayNames(day), day.ToString()))
+            Next
+            For Each view As String In {"Day", "Week", "Month"}
+                dlCalendarView.Items.Add(New System.Web.UI.WebControls.ListItem(uscToken.GetText("[ME_TXT-" & view & "]", False), view))
+            Next
+            SelectValue(dlStartWorkDay, MailboxSetting("StartWorkDay"))
+            SelectValue(dlEndWorkDay, MailboxSetting("EndWorkDay"))
+            SelectValue(dlCalendarView, MailboxSetting("CalendarView"))
+        End Sub
+
+        Private Shared Sub SelectValue(list As System.Web.UI.WebControls.DropDownList, value As String)
+            Dim item As System.Web.UI.WebControls.ListItem = list.Items.FindByValue(value)
+            If item IsNot Nothing Then item.Selected = True
+        End Sub
     End Class
 End Namespace
