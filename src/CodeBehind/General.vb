@@ -1,4 +1,15 @@
+Imports System.Globalization
+Imports System.Text
+Imports System.Web.UI.WebControls
+Imports CylaTia.Store
+
 Namespace CylaTia.Clients.WebMail
+    ''' <summary>
+    ''' The General options page: account, password recovery, regional settings, contact details
+    ''' and personalisation. Fills the page's lists with their choices and the mailbox's current
+    ''' values (mailbox settings DefaultAddress, CharSet, TimeZone, Culture, Watermark and
+    ''' MyFilesWatermark).
+    ''' </summary>
     Public Class General
         Inherits CylaTia.Clients.WebMail.WebMailPage
 
@@ -19,20 +30,42 @@ Namespace CylaTia.Clients.WebMail
         Protected PersonaliseFrameHeader As ASP.mondo_lang_controls_uscpageborder_start_ascx
         Protected PersonaliseFrameFooter As ASP.mondo_lang_controls_uscpageborder_end_ascx
         Protected generalform As System.Web.UI.HtmlControls.HtmlForm
+
+        Protected Overrides Sub OnLoad(e As EventArgs)
+            MyBase.OnLoad(e)
+            If Not IsPostBack Then
+                FillList(dlDefaultAddress, MailServer.MailboxList(Postoffice, Mailbox, "addresses").Select(Function(address) New ListItem(address)), "DefaultAddress")
+                FillList(dlCharSet, Encoding.GetEncodings().Select(Function(encoding) encoding.Name).Distinct().Select(Function(name) New ListItem(name)), "CharSet")
+                FillList(dlTimeZone, TimeZoneInfo.GetSystemTimeZones().Select(Function(zone) New ListItem(zone.Id)), "TimeZone")
+                FillList(dlCulture, CultureInfo.GetCultures(CultureTypes.SpecificCultures).OrderBy(Function(culture) culture.DisplayName).Select(Function(culture) New ListItem(culture.DisplayName, culture.Name)), "Culture")
+            End If
+        End Sub
+
+        ''' <summary>Fills a list with its choices and selects the one the mailbox setting holds.</summary>
+        Private Sub FillList(list As DropDownList, items As IEnumerable(Of ListItem), settingName As String)
+            list.Items.AddRange(items.ToArray())
+            Dim current As ListItem = list.Items.FindByValue(MailboxSetting(settingName))
+            If current IsNot Nothing Then current.Selected = True
+        End Sub
+
+        ''' <summary>The name of the mailbox's own watermark image in its files, as script string text.</summary>
         Protected Function GetMyFilesWatermarkImageName() As String
-            Throw New NotImplementedException()
+            Return HttpUtility.JavaScriptStringEncode(MailboxSetting("MyFilesWatermark"))
         End Function
 
+        ''' <summary>"True" or "False", as the page's script compares it.</summary>
         Protected Function SystemSettingEnabled(name As String) As String
-            Throw New NotImplementedException()
+            Return If(SettingEnabled(name), "True", "False")
         End Function
 
         Protected Function ChatEnabled() As Boolean
-            Throw New NotImplementedException()
+            Return SettingEnabled("ChatEnabled")
         End Function
 
+        ''' <summary>The watermark list's option for one of the shared images, selected when it is the mailbox's watermark.</summary>
         Protected Function RenderGlobalWatermarkOption(fileName As String, token As String) As String
-            Throw New NotImplementedException()
+            Dim selected As String = If(MailboxSetting("Watermark") = fileName, " selected=""selected""", "")
+            Return "<option value=""" & HttpUtility.HtmlAttributeEncode(fileName) & """" & selected & ">" & uscToken.GetText(token, True) & "</option>"
         End Function
     End Class
 End Namespace
