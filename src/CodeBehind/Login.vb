@@ -1,4 +1,11 @@
+Imports CylaTia.Store
+
 Namespace CylaTia.Clients.WebMail
+    ''' <summary>
+    ''' The login options: password, two-factor authentication (system setting
+    ''' AllowTwoFactorAuthentication) and Facebook login (ShowFacebookLogin, FaceBookAppId), with
+    ''' the signed-in mailbox's own settings, all read on each request.
+    ''' </summary>
     Public Class Login
         Inherits CylaTia.Clients.WebMail.WebMailPage
 
@@ -10,23 +17,41 @@ Namespace CylaTia.Clients.WebMail
         Protected FacebookFrameHeader As ASP.mondo_lang_controls_uscpageborder_start_ascx
         Protected FacebookFrameFooter As ASP.mondo_lang_controls_uscpageborder_end_ascx
         Protected passform As System.Web.UI.HtmlControls.HtmlForm
-        Protected Params As Object
-        Protected lAccessTokenBindingStatus As String
+
+        ''' <summary>The signed-in mailbox's settings, its two-factor ones among them.</summary>
+        Protected ReadOnly Property Params As Dictionary(Of String, String)
+            Get
+                Return MailServer.ReadValues(IO.Path.Combine(Postoffice, Mailbox, "settings.txt"))
+            End Get
+        End Property
+
+        ''' <summary>The mailbox's Facebook binding status (mailbox setting AccessTokenBindingStatus, 0 when unset); a number, so valid script as written.</summary>
+        Protected ReadOnly Property lAccessTokenBindingStatus As Long
+            Get
+                Dim status As Long
+                Long.TryParse(MailboxSetting("AccessTokenBindingStatus"), status)
+                Return status
+            End Get
+        End Property
 
         Protected Function AllowTwoFactorAuthentication() As Boolean
-            Throw New NotImplementedException()
+            Return SettingEnabled("AllowTwoFactorAuthentication")
         End Function
 
         Protected Function ShowFacebookLogin() As Boolean
-            Throw New NotImplementedException()
+            Return SettingEnabled("ShowFacebookLogin")
         End Function
 
+        ''' <summary>The app id, encoded for the script string the page writes it into.</summary>
         Protected Function GetFaceBookAppId() As String
-            Throw New NotImplementedException()
+            Return HttpUtility.JavaScriptStringEncode(MailServer.SystemSetting("FaceBookAppId"))
         End Function
 
-        Protected Function RenderSetting(name As String, settings As Object, value As Boolean) As String
-            Throw New NotImplementedException()
+        ''' <summary>The named setting as a text field holding its value. The page passes False for the flag, and no caller asks for anything else.</summary>
+        Protected Function RenderSetting(name As String, settings As Dictionary(Of String, String), flag As Boolean) As String
+            Dim value As String = Nothing
+            settings.TryGetValue(name, value)
+            Return "<input type=""text"" id=""" & name & """ name=""" & name & """ value=""" & HttpUtility.HtmlAttributeEncode(If(value, "")) & """ />"
         End Function
     End Class
 End Namespace

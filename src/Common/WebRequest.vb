@@ -1,16 +1,27 @@
+Imports CylaTia.Store
+
 Namespace CylaTia
     Public Module WebRequest
 
+        ''' <summary>
+        ''' The Facebook library script for the post office when its Facebook login is on (setting
+        ''' FacebookLogin of its settings file, on unless empty, "0" or "false"), else nothing.
+        ''' The script runs after the page is parsed, so the page's own init is in place by then.
+        ''' </summary>
         Public Function GetFacebookLibrary(account As String, unused As String) As String
-            Throw New NotImplementedException()
+            Dim value As String = Nothing
+            MailServer.ReadValues(IO.Path.Combine(account, "settings.txt")).TryGetValue("FacebookLogin", value)
+            If value Is Nothing OrElse value = "" OrElse value = "0" OrElse value.Equals("false", StringComparison.OrdinalIgnoreCase) Then Return ""
+            Return "<script type=""text/javascript"" defer=""defer"" src=""https://connect.facebook.net/en_US/sdk.js""></script>"
         End Function
 
     End Module
 
     Public Module StoreUtilities
 
+        ''' <summary>The post office that serves the host name; empty when none does.</summary>
         Public Function GetAccountFromHostName(hostName As String) As String
-            Throw New NotImplementedException()
+            Return MailServer.PostofficeForHost(hostName)
         End Function
 
     End Module
