@@ -40,24 +40,66 @@ Namespace CylaTia.Clients.WebMail
         Protected SelectedEditor As CylaTia.WebMail.Configuration.EditorSelection
         Protected bIdentitiesEnabled As Boolean
 
-        Protected Function GetVirtualApplicationPath() As String
-            Throw New NotImplementedException()
+        ''' <summary>The fonts the editor font list offers.</summary>
+        Private Shared ReadOnly EditorFonts As String() = {"Arial", "Courier New", "Georgia", "Tahoma", "Times New Roman", "Verdana"}
+
+        ''' <summary>
+        ''' Reads the configured editor and the identities setting, and on first request shows the
+        ''' mailbox's current settings in the form's controls.
+        ''' </summary>
+        Protected Overrides Sub OnLoad(e As EventArgs)
+            MyBase.OnLoad(e)
+            [Enum].TryParse(CylaTia.Store.MailServer.SystemSetting("SelectedEditor"), True, SelectedEditor)
+            bIdentitiesEnabled = SettingEnabled("IdentitiesEnabled")
+            If IsPostBack Then Return
+            chkSpellcheck.Checked = MailboxSettingOn("Spellcheck")
+            For Each font As String In EditorFonts
+                optFont.Items.Add(font)
+            Next
+            Dim selectedFont As System.Web.UI.WebControls.ListItem = optFont.Items.FindByValue(MailboxSetting("EditorFont"))
+            If selectedFont IsNot Nothing Then selectedFont.Selected = True
+            txtEditorFontSize.Text = MailboxSetting("EditorFontSize")
+            chkAddNewContact.Checked = MailboxSettingOn("AddNewContacts")
+            chkEnableAutoResponse.Checked = MailboxSettingOn("AutoResponse")
+            txtSubject.Text = MailboxSetting("AutoResponseSubject")
+            txtAutoResponse.Text = MailboxSetting("AutoResponseMessage")
+            chkEnableOOFRestriction.Checked = MailboxSettingOn("AutoResponseRestriction")
+            chkRedirect.Checked = MailboxSettingOn("Redirect")
+            txtRedirect.Text = MailboxSetting("RedirectAddress")
+            chkKeepCopy.Checked = MailboxSettingOn("RedirectKeepCopy")
+            chkAutoSignature.Checked = MailboxSettingOn("AutoSignature")
+            txtSignatureText.Text = MailboxSetting("SignatureText")
+        End Sub
+
+        ''' <summary>A mailbox setting is on unless it is empty, "0" or "false".</summary>
+        Private Function MailboxSettingOn(name As String) As Boolean
+            Dim value As String = MailboxSetting(name)
+            Return value <> "" AndAlso value <> "0" AndAlso Not value.Equals("false", StringComparison.OrdinalIgnoreCase)
         End Function
 
-        Protected Function Editor_PageVariableInitialisation(value As Boolean) As String
-            Throw New NotImplementedException()
+        ''' <summary>The application's virtual path, ending in "/".</summary>
+        Protected Function GetVirtualApplicationPath() As String
+            Return VirtualPathUtility.AppendTrailingSlash(Request.ApplicationPath)
+        End Function
+
+        ''' <summary>
+        ''' The page's script variables for the configured editor: its name, and whether it has
+        ''' loaded yet.
+        ''' </summary>
+        Protected Function Editor_PageVariableInitialisation(loaded As Boolean) As String
+            Return "var sEditor = '" & SelectedEditor.ToString() & "';" & vbCrLf & "var bEditorLoaded = " & If(loaded, "true", "false") & ";" & vbCrLf
         End Function
 
         Protected Function SpellcheckOnSendLicensed() As Boolean
-            Throw New NotImplementedException()
+            Return CylaTia.Licensing.Licence.IsLicensed("SpellcheckOnSend")
         End Function
 
         Protected Function AddNewContactsLicensed() As Boolean
-            Throw New NotImplementedException()
+            Return CylaTia.Licensing.Licence.IsLicensed("AddNewContacts")
         End Function
 
         Protected Function AutoResponderRestrictionsEnabled() As Boolean
-            Throw New NotImplementedException()
+            Return SettingEnabled("AutoResponderRestrictionsEnabled")
         End Function
     End Class
 End Namespace

@@ -1,20 +1,43 @@
 Namespace CylaTia.WebMail
+    ''' <summary>
+    ''' The editor the pages use for message and signature text, and the script text that loads it
+    ''' and reads or sets an editor's text. An editor is named by the id of the element it sits in.
+    ''' </summary>
     Public Module Configuration
 
         Public Enum EditorSelection
-            None
+            ''' <summary>The page's own text area, inside the editor's element.</summary>
+            TextArea
+            ''' <summary>The client script library's HTML editor.</summary>
+            HTML
         End Enum
 
+        ''' <summary>The script tags that load the editor, under the application's path (ending in "/").</summary>
         Public Function Editor_ScriptIncludes(editor As EditorSelection, applicationPath As String) As String
-            Throw New NotImplementedException()
+            If editor = EditorSelection.HTML Then
+                Return "<script type=""text/javascript"" src=""" & applicationPath & "Mondo/Scripts/HTMLEditor.js""></script>"
+            End If
+            Return ""
         End Function
 
+        ''' <summary>A script statement that puts the text of the editor in element elementId into the variable.</summary>
         Public Function Editor_GetValue(editor As EditorSelection, variable As String, elementId As String) As String
-            Throw New NotImplementedException()
+            If editor = EditorSelection.HTML Then
+                Return variable & " = HTMLEditor_GetValue('" & elementId & "');"
+            End If
+            Return variable & " = document.querySelector('#" & elementId & " textarea').value;"
         End Function
 
+        ''' <summary>
+        ''' A script statement that sets the text of the editor in element elementId to the script
+        ''' expression value, or empties it when value is "". The callers pass "" as unused.
+        ''' </summary>
         Public Function Editor_SetValue(editor As EditorSelection, value As String, unused As String, elementId As String) As String
-            Throw New NotImplementedException()
+            If value = "" Then value = "''"
+            If editor = EditorSelection.HTML Then
+                Return "HTMLEditor_SetValue('" & elementId & "', " & value & ");"
+            End If
+            Return "document.querySelector('#" & elementId & " textarea').value = " & value & ";"
         End Function
 
     End Module
