@@ -1,3 +1,5 @@
+Imports CylaTia.Store
+
 Namespace CylaTia.Clients.WebMail
     Public Class Advanced
         Inherits CylaTia.Clients.WebMail.WebMailPage
@@ -26,12 +28,21 @@ Namespace CylaTia.Clients.WebMail
         Protected defaultIMAPPort As String
         Protected defaultIMAPSSL As String
 
+        ''' <summary>The import section's starting values, from the mail server's settings of this request.</summary>
+        Protected Overrides Sub OnLoad(e As EventArgs)
+            MyBase.OnLoad(e)
+            defaultCardDAVURL = MailServer.SystemSetting("CardDAVURL")
+            defaultCalDAVURL = MailServer.SystemSetting("CalDAVURL")
+            defaultIMAPPort = MailServer.SystemSetting("IMAPPort")
+            defaultIMAPSSL = MailServer.SystemSetting("IMAPSSL")
+        End Sub
+
         Protected Function AllowImport() As Boolean
-            Throw New NotImplementedException()
+            Return SettingEnabled("AllowImport")
         End Function
 
         Protected Function ShowEASManagement() As Boolean
-            Throw New NotImplementedException()
+            Return SettingEnabled("ShowEASManagement")
         End Function
     End Class
 End Namespace
