@@ -24,6 +24,7 @@ Namespace CylaTia.Clients.WebMail
         ''' </summary>
         Protected Overrides Sub OnLoad(e As EventArgs)
             MyBase.OnLoad(e)
+            If IsPostBack Then Return
             Dim dayNames As String() = Globalization.CultureInfo.GetCultureInfo(CStr(Session("LANGUAGE"))).DateTimeFormat.DayNames
             For day As Integer = 0 To 6
                 dlStartWorkDay.Items.Add(New System.Web.UI.WebControls.ListItem(dayNames(day), day.ToString()))
@@ -35,11 +36,6 @@ Namespace CylaTia.Clients.WebMail
             SelectValue(dlStartWorkDay, MailboxSetting("StartWorkDay"))
             SelectValue(dlEndWorkDay, MailboxSetting("EndWorkDay"))
             SelectValue(dlCalendarView, MailboxSetting("CalendarView"))
-        End Sub
-
-        Private Shared Sub SelectValue(list As System.Web.UI.WebControls.DropDownList, value As String)
-            Dim item As System.Web.UI.WebControls.ListItem = list.Items.FindByValue(value)
-            If item IsNot Nothing Then item.Selected = True
         End Sub
     End Class
 End Namespace

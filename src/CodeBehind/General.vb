@@ -44,8 +44,7 @@ Namespace CylaTia.Clients.WebMail
         ''' <summary>Fills a list with its choices and selects the one the mailbox setting holds.</summary>
         Private Sub FillList(list As DropDownList, items As IEnumerable(Of ListItem), settingName As String)
             list.Items.AddRange(items.ToArray())
-            Dim current As ListItem = list.Items.FindByValue(MailboxSetting(settingName))
-            If current IsNot Nothing Then current.Selected = True
+            SelectValue(list, MailboxSetting(settingName))
         End Sub
 
         ''' <summary>The name of the mailbox's own watermark image in its files, as script string text.</summary>

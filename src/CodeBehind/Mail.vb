@@ -56,8 +56,7 @@ Namespace CylaTia.Clients.WebMail
             For Each font As String In EditorFonts
                 optFont.Items.Add(font)
             Next
-            Dim selectedFont As System.Web.UI.WebControls.ListItem = optFont.Items.FindByValue(MailboxSetting("EditorFont"))
-            If selectedFont IsNot Nothing Then selectedFont.Selected = True
+            SelectValue(optFont, MailboxSetting("EditorFont"))
             txtEditorFontSize.Text = MailboxSetting("EditorFontSize")
             chkAddNewContact.Checked = MailboxSettingOn("AddNewContacts")
             chkEnableAutoResponse.Checked = MailboxSettingOn("AutoResponse")
@@ -71,10 +70,8 @@ Namespace CylaTia.Clients.WebMail
             txtSignatureText.Text = MailboxSetting("SignatureText")
         End Sub
 
-        ''' <summary>A mailbox setting is on unless it is empty, "0" or "false".</summary>
         Private Function MailboxSettingOn(name As String) As Boolean
-            Dim value As String = MailboxSetting(name)
-            Return value <> "" AndAlso value <> "0" AndAlso Not value.Equals("false", StringComparison.OrdinalIgnoreCase)
+            Return IsOn(MailboxSetting(name))
         End Function
 
         ''' <summary>The application's virtual path, ending in "/".</summary>

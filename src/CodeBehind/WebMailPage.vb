@@ -28,11 +28,20 @@ Namespace CylaTia.Clients.WebMail
             Return MailServer.MailboxSetting(Postoffice, Mailbox, name)
         End Function
 
-        ''' <summary>A system setting is on unless it is empty, "0" or "false".</summary>
-        Protected Shared Function SettingEnabled(name As String) As Boolean
-            Dim value As String = MailServer.SystemSetting(name)
+        ''' <summary>A setting's value is on unless it is empty, "0" or "false".</summary>
+        Public Shared Function IsOn(value As String) As Boolean
             Return value <> "" AndAlso value <> "0" AndAlso Not value.Equals("false", StringComparison.OrdinalIgnoreCase)
         End Function
+
+        Protected Shared Function SettingEnabled(name As String) As Boolean
+            Return IsOn(MailServer.SystemSetting(name))
+        End Function
+
+        ''' <summary>Selects the list's item of that value, if it has one.</summary>
+        Protected Shared Sub SelectValue(list As System.Web.UI.WebControls.DropDownList, value As String)
+            Dim item As System.Web.UI.WebControls.ListItem = list.Items.FindByValue(value)
+            If item IsNot Nothing Then item.Selected = True
+        End Sub
 
         ''' <summary>The session's theme, as set at sign-in.</summary>
         Protected Function GetCurrentTheme() As String

@@ -11,7 +11,7 @@ Namespace CylaTia
         Public Function GetFacebookLibrary(account As String, unused As String) As String
             Dim value As String = Nothing
             MailServer.ReadValues(IO.Path.Combine(account, "settings.txt")).TryGetValue("FacebookLogin", value)
-            If value Is Nothing OrElse value = "" OrElse value = "0" OrElse value.Equals("false", StringComparison.OrdinalIgnoreCase) Then Return ""
+            If Not CylaTia.Clients.WebMail.WebMailPage.IsOn(If(value, "")) Then Return ""
             Return "<script type=""text/javascript"" defer=""defer"" src=""https://connect.facebook.net/en_US/sdk.js""></script>"
         End Function
 
