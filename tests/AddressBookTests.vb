@@ -11,7 +11,7 @@ Public Class AddressBookTests
         Dim response As HttpResponseMessage = _site.SignIn("abook", "example.com", "&skin=Blue").Response("Mondo/lang/sys/Forms/AddressBook.aspx")
         Dim page As String = response.Content.ReadAsStringAsync().Result
         Assert.Matches("var gValidationToken = '[0-9a-f]{32}';\s+var SkinRoot = 'Blue';", page)
-        Assert.Contains("<title>Address book page title</title>", page)
+        Assert.Contains("<title>Address book</title>", page)
         Assert.Contains("<h1>Address book</h1>", page)
         Assert.Contains("<option value=""Contacts"">Contacts</option>", page)
         Assert.True(response.Headers.CacheControl.NoCache)

@@ -13,7 +13,7 @@ Public Class AdvancedTests
         Dim page As String = _site.SignIn("dave", "example.com").Page("Advanced")
         Assert.Matches("<title>\s*Advanced\s*</title>", page)
         Assert.Contains(">Enable mailbox spam filtering</label>", page)
-        Assert.Contains(">Pop retrieval caption</div>", page)
+        Assert.Contains(">Retrieve mail from other POP accounts</div>", page)
         Assert.DoesNotContain("[ME_TXT-", page)
         Assert.Equal(9, page.Split({"<div class=""pageborder"""}, StringSplitOptions.None).Length - 1)
         Assert.Contains("/Mondo/Help/Spam_Rules.htm", page)

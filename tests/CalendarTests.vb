@@ -17,7 +17,7 @@ Public Class CalendarTests
         Assert.Contains("<option selected=""selected"" value=""4"">Thursday</option>", page)
         Assert.Contains("<option selected=""selected"" value=""Month"">Month</option>", page)
         Assert.Equal(2, Split(page, "<div class=""pageborder"" style=""width:420px""><a class=""pageborder_help"" target=""_blank"" href=""/Mondo/Help/Published_Calendars.htm"">").Length - 1)
-        Assert.Contains("Share calendars caption", page)
+        Assert.Contains("Share calendars", page)
         Assert.Contains("<option value=""3"">No access to others</option>", page)
         Assert.DoesNotContain("[ME_TXT-", page)
     End Sub
@@ -28,6 +28,6 @@ Public Class CalendarTests
         Dim page As String = _site.SignIn("carla", "example.com").Page("Calendar")
         Assert.DoesNotContain("dlStartWorkDay", page)
         Assert.DoesNotContain("Work days only", page)
-        Assert.Contains("Published resource access caption", page)
+        Assert.Contains("Access to published calendars", page)
     End Sub
 End Class

@@ -14,7 +14,7 @@ Public Class ManageConnectionsTests
         Dim page As String = browser.Page("ManageConnections")
         Assert.Contains("var sUser = 'erin';", page)
         Assert.Contains("<div class=""pageborder"" style=""width:420px""><a class=""pageborder_help"" target=""_blank"" href=""/Mondo/Help/Shared_Folders.htm"">", page)
-        For Each label As String In {"<title>Connections</title>", "Mailbox to open", "Mail user label", "Resource to open label", "value=""Connect"""}
+        For Each label As String In {"<title>Connections</title>", "Mailbox to open", "Mail user", "Resource to open", "value=""Connect"""}
             Assert.Contains(label, page)
         Next
         Dim tokenPattern As String = "<form .*<input type=""hidden"" name=""ME_VALIDATIONTOKEN"" value=""(\w{32})"" />.*</form>"
