@@ -134,7 +134,7 @@ Namespace ASP
             __w.Write(uscToken.GetText("[ME_TXT-Select/DeselectAll]", True))
             __w.Write(""" onclick=""SetSelectAllCheckbox(this);""/></td>" & vbCrLf & "                                                                  <td class=""dataTable_icon"" id=""ContactGroup""><div class=""dataTable_icon_group_head"" title=""")
             __w.Write(uscToken.GetText("[ME_TXT-SortBy]", True))
-            __w.Write(" [ME_TXT-Group]"" onclick=""ToggleColSort(this, 2)""></div></td>" & vbCrLf & "                                                                  <td class=""dataTable_name"" id=""FullName"" title=""")
+            __w.Write(" " & uscToken.GetText("[ME_TXT-Group]", True) & """ onclick=""ToggleColSort(this, 2)""></div></td>" & vbCrLf & "                                                                  <td class=""dataTable_name"" id=""FullName"" title=""")
             __w.Write(uscToken.GetText("[ME_TXT-SortByFullName]", True))
             __w.Write(""">" & vbCrLf & "                                              " & vbTab & "                    <div class=""tableHead_bttn_shell"" onclick=""ToggleColSort(this, 3)"">" & vbCrLf & "                                                                       <div class=""tableHead_bttn_txt"">")
             __w.Write(uscToken.GetText("[ME_TXT-FullName]", True))

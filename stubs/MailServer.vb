@@ -6,6 +6,8 @@
 '   hosts.txt                        host name=post office
 '   <post office>/<mailbox>/settings.txt     name=value mailbox settings
 '   <post office>/<mailbox>/<list>.txt       one entry a line (addresses, contacts, activity...)
+'   <post office>/<mailbox>/files/           the mailbox's uploaded files
+' A backslash or line break inside an entry or a value is stored as \\ or \n.
 Imports System.IO
 
 Namespace CylaTia.Store
@@ -33,8 +35,24 @@ Namespace CylaTia.Store
         Public Function ReadList(fileName As String) As String()
             Dim fullName As String = Path.Combine(Folder(), fileName)
             If Not File.Exists(fullName) Then Return New String() {}
-            Return File.ReadAllLines(fullName).Where(Function(line) line.Trim() <> "").ToArray()
+            Return File.ReadAllLines(fullName).Where(Function(line) line.Trim() <> "").Select(Function(line) Text.RegularExpressions.Regex.Replace(line, "\\(.)", Function(escape) If(escape.Groups(1).Value = "n", vbLf, escape.Groups(1).Value))).ToArray()
         End Function
+
+        ''' <summary>Writes the entries of a list file under the folder, one a line.</summary>
+        Public Sub WriteList(fileName As String, entries As IEnumerable(Of String))
+            Dim fullName As String = Path.Combine(Folder(), fileName)
+            Directory.CreateDirectory(Path.GetDirectoryName(fullName))
+            File.WriteAllLines(fullName, entries.Select(Function(entry) entry.Replace("\", "\\").Replace(vbCrLf, vbLf).Replace(vbLf, "\n")))
+        End Sub
+
+        ''' <summary>Saves name=value pairs into a file; its other names keep their values.</summary>
+        Public Sub SaveValues(fileName As String, pairs As IDictionary(Of String, String))
+            Dim values As Dictionary(Of String, String) = ReadValues(fileName)
+            For Each pair As KeyValuePair(Of String, String) In pairs
+                values(pair.Key) = pair.Value
+            Next
+            WriteList(fileName, values.Select(Function(pair) pair.Key & "=" & pair.Value))
+        End Sub
 
         Public Function SystemSetting(name As String) As String
             Dim value As String = Nothing

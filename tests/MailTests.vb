@@ -34,6 +34,15 @@ Public Class MailTests
     End Sub
 
     <Fact>
+    Public Sub HidesTheUnlicensedOptionsInTheBrowser()
+        _site.WriteData("system.txt", "IdentitiesEnabled=0")
+        _site.Chromium.SignIn("mailtest", "Mail.aspx")
+        Assert.Equal("none", _site.Chromium.Run("return $('#tblSpellcheck').css('display');"))
+        Assert.Equal("none", _site.Chromium.Run("return $('#tblAddNewContact').css('display');"))
+        Assert.Empty(_site.Chromium.Errors())
+    End Sub
+
+    <Fact>
     Public Sub ShowsRestrictionTimesOnlyWhileRestrictionsAreEnabled()
         Dim page As String = MailPage("AutoResponderRestrictionsEnabled=1")
         Assert.Contains("id=""chkEnableOOFRestriction""", page)

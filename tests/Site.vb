@@ -11,6 +11,7 @@ Public Class Site
     Public ReadOnly MailServerFolder As String = Path.Combine(Path.GetTempPath(), "site-tests-" & Guid.NewGuid().ToString("N"))
     Public ReadOnly Port As Integer
     Private ReadOnly _server As Process
+    Private _chromium As Chromium
 
     Public Sub New()
         Directory.CreateDirectory(MailServerFolder)
@@ -53,7 +54,16 @@ Public Class Site
         Return browser
     End Function
 
+    ''' <summary>The one headless Chromium of the tests, started when first asked for.</summary>
+    Public ReadOnly Property Chromium As Chromium
+        Get
+            If _chromium Is Nothing Then _chromium = New Chromium(Me)
+            Return _chromium
+        End Get
+    End Property
+
     Public Sub Dispose() Implements IDisposable.Dispose
+        _chromium?.Dispose()
         Process.Start("kill", "-TERM -- -" & _server.Id).WaitForExit()
         _server.WaitForExit(10000)
     End Sub

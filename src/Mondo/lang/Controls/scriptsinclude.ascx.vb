@@ -1,7 +1,8 @@
 Namespace ASP
     ''' <summary>
-    ''' Includes the webmail's client script library. With the EXPIRE flag the response expires at
-    ''' once, so the browser asks for the page again each time.
+    ''' Includes jQuery and the webmail's client script library, with the session's validation
+    ''' token that the library sends with each request to the servlet. With the EXPIRE flag the
+    ''' response expires at once, so the browser asks for the page again each time.
     ''' </summary>
     Public Class mondo_lang_controls_scriptsinclude_ascx
         Inherits System.Web.UI.UserControl
@@ -17,7 +18,9 @@ Namespace ASP
         End Sub
 
         Protected Overrides Sub Render(writer As System.Web.UI.HtmlTextWriter)
+            writer.Write("<script type=""text/javascript"" src=""" & Page.ResolveUrl("~/Mondo/Scripts/jquery.min.js") & """></script>")
             writer.Write("<script type=""text/javascript"" src=""" & Page.ResolveUrl("~/Mondo/Scripts/WebMail.js") & """></script>")
+            writer.Write("<script type=""text/javascript"">var gValidationToken = '" & HttpUtility.JavaScriptStringEncode(CStr(Session("ME_VALIDATIONTOKEN"))) & "';</script>")
         End Sub
 
     End Class
