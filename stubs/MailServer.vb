@@ -7,6 +7,10 @@
 '   <post office>/<mailbox>/settings.txt     name=value mailbox settings
 '   <post office>/<mailbox>/<list>.txt       one entry a line (addresses, contacts, activity...)
 '   <post office>/<mailbox>/files/           the mailbox's uploaded files
+'   <post office>/<mailbox>/folders.txt      its folders: name<TAB>unread messages
+'   <post office>/<mailbox>/contact.txt      its directory contact: vCard names (FN, EMAIL...)
+'   <post office>/<mailbox>/shares.txt       its shared folders: folder<TAB>mailbox<TAB>access
+'                                            (1 read only, 2 full)
 ' A backslash or line break inside an entry or a value is stored as \\ or \n.
 Imports System.IO
 
