@@ -51,6 +51,7 @@ Namespace CylaTia.Clients.WebMail
             MyBase.OnLoad(e)
             [Enum].TryParse(CylaTia.Store.MailServer.SystemSetting("SelectedEditor"), True, SelectedEditor)
             bIdentitiesEnabled = SettingEnabled("IdentitiesEnabled")
+            RegisterScriptValues()
             If IsPostBack Then Return
             chkSpellcheck.Checked = MailboxSettingOn("Spellcheck")
             For Each font As String In EditorFonts
@@ -68,6 +69,23 @@ Namespace CylaTia.Clients.WebMail
             chkKeepCopy.Checked = MailboxSettingOn("RedirectKeepCopy")
             chkAutoSignature.Checked = MailboxSettingOn("AutoSignature")
             txtSignatureText.Text = MailboxSetting("SignatureText")
+        End Sub
+
+        ''' <summary>The language's texts the page's script shows, by their tokens' names.</summary>
+        Private Shared ReadOnly ScriptTokens As String() = {"Edit", "EnterSenderOrDomain", "Remove"}
+
+        ''' <summary>
+        ''' Hands the page's script the language's texts it shows (oMailTexts) and the
+        ''' mailbox's settings of the fields that are no server controls (oMailSettings): the
+        ''' compose format, the new-window box and the auto response's restriction times.
+        ''' </summary>
+        Private Sub RegisterScriptValues()
+            Dim json As New System.Web.Script.Serialization.JavaScriptSerializer()
+            Dim texts As Dictionary(Of String, String) = ScriptTokens.ToDictionary(Function(name) name, Function(name) uscToken.GetText("[ME_TXT-" & name & "]", False))
+            Dim settings As New Dictionary(Of String, Object) From {
+                {"ComposeFormat", MailboxSetting("ComposeFormat")}, {"NewWindow", MailboxSettingOn("NewWindow")},
+                {"AutoResponseStartTime", MailboxSetting("AutoResponseStartTime")}, {"AutoResponseFinishTime", MailboxSetting("AutoResponseFinishTime")}}
+            ClientScript.RegisterStartupScript(GetType(Mail), "ScriptValues", "var oMailTexts = " & json.Serialize(texts) & ";" & vbCrLf & "var oMailSettings = " & json.Serialize(settings) & ";", True)
         End Sub
 
         Private Function MailboxSettingOn(name As String) As Boolean
