@@ -50,4 +50,49 @@ Public Class GeneralTests
         Assert.Contains("var GreyListingEnabled = 'True' == 'True';", page)
         Assert.DoesNotContain("$(""#XMPPAutoLoginOption"").hide();", page)
     End Sub
+
+    ''' <summary>Runs the script in the Options page with f the framed page's window.</summary>
+    Private Function InFrame(script As String) As Object
+        Return _site.Chromium.Run("var f = document.getElementById('OptionsFrame').contentWindow; " & script)
+    End Function
+
+    ''' <summary>Waits until the script, run as InFrame runs it once the framed page has loaded, returns a true value.</summary>
+    Private Sub InFrameWaitFor(script As String)
+        _site.Chromium.WaitFor("var f = document.getElementById('OptionsFrame').contentWindow; if (!f.gContact) return false; " & script)
+    End Sub
+
+    <Fact>
+    Public Sub ShowsTheContactSavesSettingsThroughTheOptionsSaveAndMakesAnUploadTheMyFilesWatermark()
+        _site.WriteData("example.com/gena/settings.txt", "TimeZone=Europe/London")
+        _site.WriteData("example.com/gena/contact.txt", String.Join(vbLf, "FN=Gena Jones", "TEL_HOME=+1 555 0300", "NOTE=Line one\nLine two"))
+        _site.Chromium.SignIn("gena", "Options.aspx")
+        InFrameWaitFor("return f.gContact.FN;")
+        Assert.Equal("Gena Jones|+1 555 0300|Line one" & vbLf & "Line two", InFrame("return ['FN', 'TEL_HOME', 'NOTE'].map(function (n) { return f.$('[name=' + n + ']').val(); }).join('|');"))
+
+        InFrame("var files = new f.DataTransfer(); files.items.add(new f.File(['GIF89a'], 'gena.gif', { type: 'image/gif' }));
+            var input = f.document.getElementById('uscFileUpload_file'); input.files = files.files; input.dispatchEvent(new f.Event('change'));")
+        InFrameWaitFor("return f.$('#MyFilesWatermark').val() == 'gena.gif';")
+        InFrame("f.$('#DisplayName').val('Gena J'); f.$('#dlTimeZone').val('America/New_York'); f.$('#StartupPage').val('Calendar');
+            f.$('#WatermarkList').val('$other'); f.$('[name=ORG]').val('Acme'); $('#SaveButton').click();")
+
+        _site.Chromium.Open("Options.aspx")
+        InFrameWaitFor("return f.gContact.FN;")
+        Assert.Equal("Gena J|America/New_York|Calendar|$other|gena.gif|true|Acme", InFrame("return [f.$('#DisplayName').val(), f.$('#dlTimeZone').val(), f.$('#StartupPage').val(),
+            f.$('#WatermarkList').val(), f.$('#MyFilesWatermark').val(), f.$('#MyFilesOption').is(':visible'), f.$('[name=ORG]').val()].join('|');"))
+        Assert.Empty(_site.Chromium.Errors())
+    End Sub
+
+    <Fact>
+    Public Sub ScrollsToTheSectionShowsOneContactTabWatermarkRowsForOtherOnlyAndSavesOnlyWhatWasHeldOrChanged()
+        _site.WriteData("example.com/gena/settings.txt", String.Join(vbLf, "Watermark=Dove.png", "EnableBackgroundImage=false", "MoveDeletedToDeletedItems=1"))
+        _site.WriteData("example.com/gena/contact.txt", "FN=Gena" & vbLf & "ORG=Acme")
+        _site.Chromium.SignIn("gena", "General.aspx#Personalise")
+        Assert.Equal("true|false|false|true|GeneralTabPanel", _site.Chromium.Run("return [window.scrollY > 0, $('#WatermarkURLOption').is(':visible'), $('#EnableBackgroundImage').prop('checked'),
+            $('#MoveDeletedToDeletedItems').prop('checked'), $('#ContactDetailsTabControl > table:visible').attr('id')].join('|');"))
+        _site.Chromium.Run("$('#WatermarkList').val('$other').change(); $('#CompanyTab').click(); $('[name=ORG]').val(''); $('[name=TITLE]').val('Boss'); $('#DisplayName').val('G');")
+        Assert.Equal("true|true|CompanyTabPanel", _site.Chromium.Run("return [$('#WatermarkURLOption').is(':visible'), $('#MyFilesOption').is(':visible'),
+            $('#ContactDetailsTabControl > table:visible').map(function () { return this.id; }).get().join()].join('|');"))
+        Assert.Equal("{""settings"":{""DisplayName"":""G"",""MoveDeletedToDeletedItems"":""1"",""EnableBackgroundImage"":""0"",""Watermark"":""$other""}," &
+            """contact"":{""FN"":""Gena"",""ORG"":"""",""TITLE"":""Boss""}}", _site.Chromium.Run("return JSON.stringify(GetSaveValues());"))
+    End Sub
 End Class

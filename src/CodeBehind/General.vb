@@ -8,7 +8,8 @@ Namespace CylaTia.Clients.WebMail
     ''' The General options page: account, password recovery, regional settings, contact details
     ''' and personalisation. Fills the page's lists with their choices and the mailbox's current
     ''' values (mailbox settings DefaultAddress, CharSet, TimeZone, Culture, Watermark and
-    ''' MyFilesWatermark).
+    ''' MyFilesWatermark) and hands the page's script the startup page choices; the script shows
+    ''' and saves the other settings.
     ''' </summary>
     Public Class General
         Inherits CylaTia.Clients.WebMail.WebMailPage
@@ -31,6 +32,9 @@ Namespace CylaTia.Clients.WebMail
         Protected PersonaliseFrameFooter As ASP.mondo_lang_controls_uscpageborder_end_ascx
         Protected generalform As System.Web.UI.HtmlControls.HtmlForm
 
+        ''' <summary>The webmail's start views, each its language token without brackets, as the mailbox setting StartupPage holds it.</summary>
+        Private Shared ReadOnly StartupPages As String() = {"Summary", "Inbox", "Calendar", "Contacts"}
+
         Protected Overrides Sub OnLoad(e As EventArgs)
             MyBase.OnLoad(e)
             If Not IsPostBack Then
@@ -39,6 +43,10 @@ Namespace CylaTia.Clients.WebMail
                 FillList(dlTimeZone, TimeZoneInfo.GetSystemTimeZones().Select(Function(zone) New ListItem(zone.Id)), "TimeZone")
                 FillList(dlCulture, CultureInfo.GetCultures(CultureTypes.SpecificCultures).OrderBy(Function(culture) culture.DisplayName).Select(Function(culture) New ListItem(culture.DisplayName, culture.Name)), "Culture")
             End If
+            ' The script array StartupPages: [setting value, translated name] of each start view.
+            For Each view As String In StartupPages
+                ClientScript.RegisterArrayDeclaration("StartupPages", "[" & HttpUtility.JavaScriptStringEncode(view, True) & ", " & HttpUtility.JavaScriptStringEncode(uscToken.GetText("[ME_TXT-" & view & "]", False), True) & "]")
+            Next
         End Sub
 
         ''' <summary>Fills a list with its choices and selects the one the mailbox setting holds.</summary>
