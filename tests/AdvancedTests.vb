@@ -14,7 +14,7 @@ Public Class AdvancedTests
         Assert.Matches("<title>\s*Advanced\s*</title>", page)
         Assert.Contains(">Enable mailbox spam filtering</label>", page)
         Assert.Contains(">Retrieve mail from other POP accounts</div>", page)
-        Assert.DoesNotContain("[ME_TXT-", page)
+        Assert.DoesNotMatch("(?<!ScriptTranslations\[[""'])\[ME_TXT-", page)
         Assert.Equal(9, page.Split({"<div class=""pageborder"""}, StringSplitOptions.None).Length - 1)
         Assert.Contains("/Mondo/Help/Spam_Rules.htm", page)
         Assert.Contains("/Mondo/Help/Filtering.htm", page)
@@ -39,5 +39,63 @@ Public Class AdvancedTests
         Assert.DoesNotContain("checked=""checked""", page)
         Assert.Contains("#DefaultOperator_label {display:none}", page)
         Assert.Contains("#DefaultOperator {display:none}", page)
+    End Sub
+    Private Function ImportsRecorded() As String
+        Dim fileName As String = Path.Combine(_site.MailServerFolder, "example.com", "dave", "imports.txt")
+        Return If(File.Exists(fileName), File.ReadAllText(fileName), "")
+    End Function
+
+    Private Sub WriteMailbox(devices As String)
+        _site.WriteData("system.txt", "ProductVersion=11.2" & vbLf & "ShowEASManagement=1" & vbLf & "AllowImport=1")
+        _site.WriteData("example.com/dave/folders.txt", "Inbox" & vbTab & "2" & vbLf & "Archive" & vbTab & "0")
+        For Each list As String In {"settings", "filters", "popaccounts", "imports"}
+            _site.WriteData("example.com/dave/" & list & ".txt", "")
+        Next
+        _site.WriteData("example.com/dave/syncmldevices.txt", devices)
+    End Sub
+
+    <Fact>
+    Public Sub SavesSpamActionsAndKeepsFiltersAccountsDevicesAndImports()
+        WriteMailbox("Phone" & vbTab & "2024-05-02 09:30" & vbLf & "Tablet" & vbTab & "2024-05-03 08:05")
+        Dim chromium As Chromium = _site.Chromium
+        chromium.SignIn("dave", "Options.aspx")
+        chromium.Run("GoToOptionsSection('Advanced.aspx#SpamFiltering');")
+        chromium.WaitFor("var frame = OptionsFrame.window; return /Advanced/.test(frame.location.pathname) && frame.document.readyState == 'complete';")
+        chromium.Run("var frame = OptionsFrame.window; frame.$('#chkSpamFiltering').prop('checked', true); frame.$('#HighAction').val('move').change(); frame.$('#HighActionDirectoryList').val('Archive');" &
+                     "$('#SaveButton').click();")
+        chromium.Open("Advanced.aspx")
+        Assert.Equal("true move Archive false", chromium.Run("return [$('#chkSpamFiltering').prop('checked'), $('#HighAction').val(), $('#HighActionDirectoryList').val(), $('#HighActionDirectoryList').prop('disabled')].join(' ');"))
+
+        chromium.Run("window.alert = function () { };" &
+                     "$('#btnNewFilter').click(); $('#FilterDescription').val('Invoices'); $('#chkSubject').prop('checked', true); $('#txtSubject').val('invoice'); $('#FilterAction').val('move'); $('#FilterDirectory').val('Archive'); $('#btnFilterSave').click();" &
+                     "$('#btnAddAccount').click(); $('#POPServer').val('pop.example.org'); $('#POPPort').val('110'); $('#POPUsername').val('dave'); $('#btnPOPOK').click();" &
+                     "$('#SyncMLDeviceList input[type=radio]').first().prop('checked', true); $('#SyncMLDeviceList').next().click();" &
+                     "$('#chkIMAP').click(); $('#txtPassword').val('secret'); $('#btnImportCardDAV').click();")
+        chromium.Open("Advanced.aspx")
+        Assert.Equal("Invoices|Move message to folder...", chromium.Run("return $('#FilterList tr:eq(1) td').slice(1).map(function () { return $(this).text(); }).get().join('|');"))
+        Assert.Equal("pop.example.org|110|dave", chromium.Run("return $('#POPAccountList tr:eq(1) td').slice(1, 4).map(function () { return $(this).text(); }).get().join('|');"))
+        Assert.Equal("Tablet2024-05-03 08:05", chromium.Run("return $('#SyncMLDeviceList tr').slice(1).text();"))
+        Assert.Matches("Password=secret&CardDAV=0&.*&IMAP=1&IMAPServer=", ImportsRecorded())
+        Assert.Empty(chromium.Errors())
+    End Sub
+
+    <Fact>
+    Public Sub RefusesAFilterWithoutDescriptionAndAnImportOfNothing()
+        WriteMailbox("")
+        Dim chromium As Chromium = _site.Chromium
+        chromium.SignIn("dave", "Advanced.aspx")
+        Assert.Equal("Please enter a description for the filter.", chromium.Run("window.alert = function (text) { window.told = text; };" &
+                     "$('#btnNewFilter').click(); $('#FilterDescription').val(' '); $('#btnFilterSave').click(); return told;"))
+        Assert.Equal(0, chromium.Run("return $('#FilterList tr').length - 1;"))
+        Assert.Equal("Please tick contacts, calendar or messages to import.", chromium.Run("window.alert = function (text) { window.told = text; }; $('#btnImportCardDAV').click(); return told;"))
+        Assert.Equal("", ImportsRecorded())
+    End Sub
+
+    <Fact>
+    Public Sub EnablesOnlyTheSpamActionsOwnFields()
+        WriteMailbox("")
+        _site.Chromium.SignIn("dave", "Advanced.aspx")
+        Assert.Equal("false,true true,false true,true", _site.Chromium.Run(
+            "return ['copy', 'prefix-subject', 'delete'].map(function (action) { $('#LowAction').val(action).change(); return [$('#LowActionDirectoryList').prop('disabled'), $('#LowActionPrefixText').prop('disabled')].join(); }).join(' ');"))
     End Sub
 End Class

@@ -28,6 +28,12 @@ Namespace CylaTia.Clients.WebMail
         Protected defaultIMAPPort As String
         Protected defaultIMAPSSL As String
 
+        ''' <summary>Hands the language's texts to the page's script, for the messages it shows, with the scripts the head includes.</summary>
+        Protected Overrides Sub OnInit(e As EventArgs)
+            MyBase.OnInit(e)
+            ScriptsInclude.Controls.Add(New ASP.mondo_lang_controls_scripttranslationsarray_ascx())
+        End Sub
+
         ''' <summary>The import section's starting values, from the mail server's settings of this request.</summary>
         Protected Overrides Sub OnLoad(e As EventArgs)
             MyBase.OnLoad(e)
