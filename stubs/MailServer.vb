@@ -11,6 +11,8 @@
 '   <post office>/<mailbox>/contact.txt      its directory contact: vCard names (FN, EMAIL...)
 '   <post office>/<mailbox>/shares.txt       its shared folders: folder<TAB>mailbox<TAB>access
 '                                            (1 read only, 2 full)
+'   <post office>/passwords.txt              mailbox=password, out of the request servlet's
+'                                            reach (it works inside a mailbox's folder only)
 ' A backslash or line break inside an entry or a value is stored as \\ or \n.
 Imports System.IO
 
@@ -75,6 +77,17 @@ Namespace CylaTia.Store
             ReadValues(Path.Combine(postoffice, mailbox, "settings.txt")).TryGetValue(name, value)
             Return If(value, "")
         End Function
+
+        ''' <summary>The mailbox's password; empty when it has none.</summary>
+        Public Function MailboxPassword(postoffice As String, mailbox As String) As String
+            Dim value As String = Nothing
+            ReadValues(Path.Combine(postoffice, "passwords.txt")).TryGetValue(mailbox, value)
+            Return If(value, "")
+        End Function
+
+        Public Sub SetMailboxPassword(postoffice As String, mailbox As String, password As String)
+            SaveValues(Path.Combine(postoffice, "passwords.txt"), New Dictionary(Of String, String) From {{mailbox, password}})
+        End Sub
 
         Public Function MailboxList(postoffice As String, mailbox As String, name As String) As String()
             Return ReadList(Path.Combine(postoffice, mailbox, name & ".txt"))

@@ -19,7 +19,7 @@ Public Class ChangePasswordTests
         Assert.Contains("<span id=""LoginFeedback"" class=""options_feedback""></span>", page)
         Assert.Contains("var lAccessTokenBindingStatus = 0;", page)
         Assert.Contains("ShowBindingStatus(0);", page)
-        Assert.DoesNotContain("mailboxTwoFactorModel", page)
+        Assert.DoesNotContain("id=""mailboxTwoFactorModel""", page)
         Assert.DoesNotContain("<tr id=""trConnect""", page)
         Assert.DoesNotContain("4242", page)
         Assert.DoesNotContain("sdk.js", page)
@@ -41,5 +41,57 @@ Public Class ChangePasswordTests
         Assert.Contains("src=""https://connect.facebook.net/en_US/sdk.js""", page)
         Assert.Contains("var lAccessTokenBindingStatus = 1;", page)
         Assert.Contains("ShowBindingStatus(1);", page)
+    End Sub
+
+    ''' <summary>Posts the password form as the page wrote it, with these fields; the feedback it shows.</summary>
+    Private Shared Function PostPasswordForm(browser As Browser, current As String, newPassword As String, confirmation As String) As String
+        Dim page As String = browser.Page("ChangePassword")
+        Dim form As New Dictionary(Of String, String) From {
+            {"__VIEWSTATE", Regex.Match(page, "id=""__VIEWSTATE"" value=""([^""]*)""").Groups(1).Value},
+            {"ME_VALIDATIONTOKEN", Regex.Match(page, "name=""ME_VALIDATIONTOKEN"" value=""([^""]*)""").Groups(1).Value},
+            {"CurrentPassword", current}, {"NewPassword", newPassword}, {"ConfirmNewPassword", confirmation}}
+        Return Regex.Match(browser.Get("Mondo/lang/sys/Forms/ChangePassword.aspx", form), "<span id=""LoginFeedback"" class=""options_feedback"">([^<]*)</span>").Groups(1).Value
+    End Function
+
+    <Fact>
+    Public Sub ChangesThePasswordOnlyWithTheRightCurrentOneAndAMatchingConfirmation()
+        _site.WriteData("example.com/passwords.txt", "cathy=old secret" & vbLf & "dora=hers")
+        Dim passwords As String = Path.Combine(_site.MailServerFolder, "example.com/passwords.txt")
+        Dim browser As Browser = _site.SignIn("cathy", "example.com")
+        Assert.Equal("The current password is not correct.", PostPasswordForm(browser, "hers", "new", "new"))
+        Assert.Equal("The new password and its confirmation differ.", PostPasswordForm(browser, "old secret", "new", "neu"))
+        Assert.Equal("The new password may not be empty.", PostPasswordForm(browser, "old secret", "", ""))
+        Assert.Equal({"cathy=old secret", "dora=hers"}, File.ReadAllLines(passwords))
+        Assert.Equal("Your password has been changed.", PostPasswordForm(browser, "old secret", "new", "new"))
+        Assert.Equal({"cathy=new", "dora=hers"}, File.ReadAllLines(passwords))
+    End Sub
+
+    <Fact>
+    Public Sub RefusesAPasswordPostWithoutTheSessionsToken()
+        _site.WriteData("example.com/passwords.txt", "cathy=old")
+        Dim browser As Browser = _site.SignIn("cathy", "example.com")
+        Dim page As String = browser.Page("ChangePassword")
+        Dim form As New Dictionary(Of String, String) From {
+            {"__VIEWSTATE", Regex.Match(page, "id=""__VIEWSTATE"" value=""([^""]*)""").Groups(1).Value},
+            {"ME_VALIDATIONTOKEN", "0"}, {"CurrentPassword", "old"}, {"NewPassword", "new"}, {"ConfirmNewPassword", "new"}}
+        Assert.Equal(Net.HttpStatusCode.Forbidden, browser.Response("Mondo/lang/sys/Forms/ChangePassword.aspx", form).StatusCode)
+        Assert.Equal("cathy=old", File.ReadAllText(Path.Combine(_site.MailServerFolder, "example.com/passwords.txt")).Trim())
+    End Sub
+
+    <Fact>
+    Public Sub SavesTheTwoFactorFieldsAndRemovesTheFacebookBindingInTheBrowser()
+        _site.WriteData("system.txt", "AllowTwoFactorAuthentication=1" & vbLf & "ShowFacebookLogin=1")
+        _site.WriteData("example.com/cathy/settings.txt", "mailboxTwoFactorModel=TOTP" & vbLf & "AccessTokenBindingStatus=1")
+        Dim chromium As Chromium = _site.Chromium
+        chromium.SignIn("cathy", "Options.aspx")
+        chromium.Run("GoToOptionsSection('ChangePassword.aspx#Login');")
+        chromium.WaitFor("var frame = document.getElementById('OptionsFrame').contentWindow; return /ChangePassword/.test(frame.location.pathname) && frame.document.readyState == 'complete' && frame.$('#NewPassword').length > 0;")
+        Assert.Equal("none", chromium.Run("var frame = document.getElementById('OptionsFrame').contentWindow; return frame.$('#trConnect').css('display');"))
+        chromium.Run("var frame = document.getElementById('OptionsFrame').contentWindow; frame.$('#mailboxTwoFactorModel').val('HOTP'); frame.$('#mailboxTwoFactorAddress').val('cathy@example.net'); frame.$('#btnRemove').click(); SaveOptions();")
+        Assert.Equal("none", chromium.Run("return document.getElementById('OptionsFrame').contentWindow.$('#trStatus').css('display');"))
+        Dim page As String = _site.SignIn("cathy", "example.com").Page("ChangePassword")
+        Assert.Contains("name=""mailboxTwoFactorModel"" value=""HOTP""", page)
+        Assert.Contains("name=""mailboxTwoFactorAddress"" value=""cathy@example.net""", page)
+        Assert.Contains("var lAccessTokenBindingStatus = 0;", page)
     End Sub
 End Class

@@ -47,6 +47,44 @@ Namespace CylaTia.Clients.WebMail
             Return HttpUtility.JavaScriptStringEncode(MailServer.SystemSetting("FaceBookAppId"))
         End Function
 
+        ''' <summary>
+        ''' Hands the page's script the password form's texts in the session's language, as
+        ''' LoginTexts, and on the form's postback changes the password.
+        ''' </summary>
+        Protected Overrides Sub OnLoad(e As EventArgs)
+            MyBase.OnLoad(e)
+            Dim texts As New Dictionary(Of String, String)
+            For Each token As String In {"CurrentPassword", "NewPassword", "ConfirmNewPassword", "ChangePassword"}
+                texts(token) = uscToken.GetText("[ME_TXT-" & token & "]", False)
+            Next
+            ClientScript.RegisterStartupScript(GetType(Login), "LoginTexts", "var LoginTexts = " & New System.Web.Script.Serialization.JavaScriptSerializer().Serialize(texts) & ";", True)
+            If Not IsPostBack Then Return
+            If Request.Form("ME_VALIDATIONTOKEN") <> CStr(Session("ME_VALIDATIONTOKEN")) Then
+                Response.StatusCode = 403
+                Response.End()
+            End If
+            ChangePassword(Request.Form("CurrentPassword"), Request.Form("NewPassword"), Request.Form("ConfirmNewPassword"))
+        End Sub
+
+        ''' <summary>
+        ''' Stores the new password when the current one is the mailbox's and the new one is not
+        ''' empty and given twice alike; LoginFeedBack says what happened.
+        ''' </summary>
+        Private Sub ChangePassword(current As String, newPassword As String, confirmation As String)
+            Dim result As String
+            If current <> MailServer.MailboxPassword(Postoffice, Mailbox) Then
+                result = "PasswordWrong"
+            ElseIf newPassword = "" Then
+                result = "PasswordEmpty"
+            ElseIf newPassword <> confirmation Then
+                result = "PasswordMismatch"
+            Else
+                MailServer.SetMailboxPassword(Postoffice, Mailbox, newPassword)
+                result = "PasswordChanged"
+            End If
+            LoginFeedBack.Text = uscToken.GetText("[ME_TXT-" & result & "]", True)
+        End Sub
+
         ''' <summary>The named setting as a text field holding its value. The page passes False for the flag, and no caller asks for anything else.</summary>
         Protected Function RenderSetting(name As String, settings As Dictionary(Of String, String), flag As Boolean) As String
             Dim value As String = Nothing
