@@ -100,7 +100,15 @@ Namespace ASP
             parameterContainer.Controls(1).RenderControl(__w)
             __w.Write(vbCrLf & "    ")
             parameterContainer.Controls(2).RenderControl(__w)
-            Me.WriteUTF8ResourceString(__w, 203647, 13546, True)
+            Me.WriteUTF8ResourceString(__w, 203647, 3000, True)
+            __w.Write(uscToken.GetText("[ME_TXT-Folder]", True))
+            Me.WriteUTF8ResourceString(__w, 206647, 200, True)
+            __w.Write(uscToken.GetText("[ME_TXT-Mailboxes]", True))
+            Me.WriteUTF8ResourceString(__w, 206847, 400, True)
+            __w.Write(uscToken.GetText("[ME_TXT-Remove]", True))
+            Me.WriteUTF8ResourceString(__w, 207247, 400, True)
+            __w.Write(uscToken.GetText("[ME_TXT-Add]", True))
+            Me.WriteUTF8ResourceString(__w, 207647, 9546, True)
         End Sub
 
         <DebuggerNonUserCode()>

@@ -11,6 +11,8 @@
 '   <post office>/<mailbox>/contact.txt      its directory contact: vCard names (FN, EMAIL...)
 '   <post office>/<mailbox>/shares.txt       its shared folders: folder<TAB>mailbox<TAB>access
 '                                            (1 read only, 2 full)
+'   <post office>/<mailbox>/connections.txt  its connections to other mailboxes' resources:
+'                                            mailbox<TAB>resource
 ' A backslash or line break inside an entry or a value is stored as \\ or \n.
 Imports System.IO
 

@@ -23,4 +23,27 @@ Public Class ManageConnectionsTests
         Assert.Contains(token, browser.Page("ManageConnections"))
         Assert.DoesNotContain(token, _site.SignIn("erin", "example.com").Page("ManageConnections"))
     End Sub
+
+    <Fact>
+    Public Sub ConnectsToAResourceInTheBrowser()
+        _site.WriteData("example.com/alice/connections.txt", "")
+        Dim chromium As Chromium = _site.Chromium
+        chromium.SignIn("alice", "ManageConnections.aspx")
+        chromium.Run("$('#txtMailUser').val('bob'); $('#txtResource').val('Calendar'); $('input[type=submit]').click();")
+        chromium.WaitFor("return $('#ConnectionsList tr').length;")
+        chromium.Open("ManageConnections.aspx")
+        Assert.Equal("bob Calendar", chromium.Run("return $('#ConnectionsList td:lt(2)').map(function () { return $(this).text(); }).get().join(' ');"))
+        Assert.Empty(chromium.Errors())
+    End Sub
+
+    <Fact>
+    Public Sub RefusesAnEmptyMailUser()
+        Dim browser As Browser = _site.SignIn("conntest", "example.com")
+        Dim form As New Dictionary(Of String, String) From {{"txtMailUser", " "}, {"txtResource", "Calendar"}}
+        For Each field As Match In Regex.Matches(browser.Page("ManageConnections"), "<input type=""hidden"" name=""([^""]+)""[^>]* value=""([^""]*)""")
+            form(field.Groups(1).Value) = field.Groups(2).Value
+        Next
+        Assert.Contains("alert('Enter a mail user.');", browser.Get("Mondo/lang/sys/Forms/ManageConnections.aspx", form))
+        Assert.False(File.Exists(Path.Combine(_site.MailServerFolder, "example.com", "conntest", "connections.txt")))
+    End Sub
 End Class
