@@ -13,6 +13,8 @@
 '                                            (1 read only, 2 full)
 '   <post office>/passwords.txt              mailbox=password, out of the request servlet's
 '                                            reach (it works inside a mailbox's folder only)
+'   <post office>/<mailbox>/connections.txt  its connections to other mailboxes' resources:
+'                                            mailbox<TAB>resource
 ' A backslash or line break inside an entry or a value is stored as \\ or \n.
 Imports System.IO
 
