@@ -11,6 +11,11 @@
 '   <post office>/<mailbox>/contact.txt      its directory contact: vCard names (FN, EMAIL...)
 '   <post office>/<mailbox>/shares.txt       its shared folders: folder<TAB>mailbox<TAB>access
 '                                            (1 read only, 2 full)
+'   <post office>/<mailbox>/contacts.txt     its contacts: group<TAB>full name<TAB>nickname<TAB>
+'                                            email<TAB>business phone<TAB>mobile phone
+'   <post office>/<mailbox>/usage.txt        its disk space in MB: Used=, Available=
+'   <post office>/<mailbox>/appointments.txt yyyy-MM-dd HH:mm<TAB>subject; tasks.txt yyyy-MM-dd<TAB>subject
+'   <post office>/<mailbox>/activity.txt     its activity log: yyyy-MM-dd HH:mm text
 ' A backslash or line break inside an entry or a value is stored as \\ or \n.
 Imports System.IO
 

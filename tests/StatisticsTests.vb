@@ -18,4 +18,18 @@ Public Class StatisticsTests
         Assert.Contains("<title>Statistics</title>", page)
         Assert.Contains("ActivityChart.aspx?Theme=Dark&CDT=", page)
     End Sub
+
+    <Fact>
+    Public Sub DrawsOneBarADayWithItsCountUpToNow()
+        Dim now As DateTime = DateTime.Now
+        _site.WriteData("example.com/stats/activity.txt", String.Join(vbLf,
+            "2024-05-02 09:14 Signed in", "2024-05-02 09:20 Sent a message", "2024-05-03 08:01 Signed in",
+            now.AddMinutes(-1).ToString("yyyy-MM-dd HH:mm") & " Signed in", now.AddDays(1).ToString("yyyy-MM-dd HH:mm") & " Not yet"))
+        Dim chromium As Chromium = _site.Chromium
+        chromium.SignIn("stats", "Statistics.aspx")
+        Const Rows As String = "var rows = $('iframe')[0].contentDocument.querySelectorAll('tr'); return $.map(rows, function (row) { return row.cells[0].textContent + ' ' + row.cells[2].textContent + ' ' + row.cells[1].firstChild.style.width; }).join('|');"
+        Assert.Equal("2024-05-02 2 100%|2024-05-03 1 50%|" & now.AddMinutes(-1).ToString("yyyy-MM-dd") & " 1 50%", chromium.WaitFor(Rows))
+        Assert.Equal("stats_bar", chromium.Run("return $('iframe')[0].contentDocument.querySelector('div').className;"))
+        Assert.Empty(chromium.Errors())
+    End Sub
 End Class
