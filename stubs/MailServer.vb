@@ -15,6 +15,11 @@
 '                                            reach (it works inside a mailbox's folder only)
 '   <post office>/<mailbox>/connections.txt  its connections to other mailboxes' resources:
 '                                            mailbox<TAB>resource
+'   <post office>/<mailbox>/contacts.txt     its contacts: group<TAB>full name<TAB>nickname<TAB>
+'                                            email<TAB>business phone<TAB>mobile phone
+'   <post office>/<mailbox>/usage.txt        its disk space in MB: Used=, Available=
+'   <post office>/<mailbox>/appointments.txt yyyy-MM-dd HH:mm<TAB>subject; tasks.txt yyyy-MM-dd<TAB>subject
+'   <post office>/<mailbox>/activity.txt     its activity log: yyyy-MM-dd HH:mm text
 ' A backslash or line break inside an entry or a value is stored as \\ or \n.
 Imports System.IO
 
