@@ -58,6 +58,12 @@ Namespace CylaTia.Store
             File.WriteAllLines(fullName, entries.Select(Function(entry) entry.Replace("\", "\\").Replace(vbCrLf, vbLf).Replace(vbLf, "\n")))
         End Sub
 
+        ''' <summary>Adds the entry to a list file under the folder, unless the list holds it.</summary>
+        Public Sub AddToList(fileName As String, entry As String)
+            Dim entries As String() = ReadList(fileName)
+            If Not entries.Contains(entry) Then WriteList(fileName, entries.Concat({entry}))
+        End Sub
+
         ''' <summary>Saves name=value pairs into a file; its other names keep their values.</summary>
         Public Sub SaveValues(fileName As String, pairs As IDictionary(Of String, String))
             Dim values As Dictionary(Of String, String) = ReadValues(fileName)

@@ -44,9 +44,7 @@ Namespace CylaTia.Stubs
                 Case "LIST-READ"
                     context.Response.Write(json.Serialize(MailServer.ReadList(MailboxFile(mailboxFolder, request("List")))))
                 Case "LIST-ADD"
-                    Dim fileName As String = MailboxFile(mailboxFolder, request("List"))
-                    Dim entries As String() = MailServer.ReadList(fileName)
-                    If Not entries.Contains(request("Entry")) Then MailServer.WriteList(fileName, entries.Concat({request("Entry")}))
+                    MailServer.AddToList(MailboxFile(mailboxFolder, request("List")), request("Entry"))
                 Case "LIST-REMOVE"
                     Dim fileName As String = MailboxFile(mailboxFolder, request("List"))
                     MailServer.WriteList(fileName, MailServer.ReadList(fileName).Where(Function(entry) entry <> request("Entry")))
@@ -70,9 +68,7 @@ Namespace CylaTia.Stubs
                     Dim name As String = Path.GetFileName(upload.FileName)
                     Directory.CreateDirectory(Path.Combine(MailServer.Folder(), mailboxFolder, "files"))
                     upload.SaveAs(Path.Combine(MailServer.Folder(), mailboxFolder, "files", name))
-                    Dim listName As String = Path.Combine(mailboxFolder, "files.txt")
-                    Dim files As String() = MailServer.ReadList(listName)
-                    If Not files.Contains(name) Then MailServer.WriteList(listName, files.Concat({name}))
+                    MailServer.AddToList(Path.Combine(mailboxFolder, "files.txt"), name)
                     context.Response.Write(name)
                 Case "IMPORT"
                     Dim arguments As String = String.Join("&", request.Form.AllKeys.Where(Function(key) Not ControlArguments.Contains(key)).Select(Function(key) key & "=" & request.Form(key)))

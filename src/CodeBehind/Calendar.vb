@@ -49,15 +49,11 @@ Namespace CylaTia.Clients.WebMail
         ''' the script's labels in the session's language.
         ''' </summary>
         Private Sub RegisterCalendarOptions()
-            Dim texts As New Dictionary(Of String, String)
-            For Each token As String In {"Calendar", "Mailbox", "AccessLevelLabel", "Remove", "AddShare"}
-                texts(token) = uscToken.GetText("[ME_TXT-" & token & "]", False)
-            Next
             Dim options As New Dictionary(Of String, Object) From {
                 {"WorkDaysOnly", IsOn(MailboxSetting("WorkDaysOnly"))},
                 {"PublishedAccessMode", MailboxSetting("PublishedAccessMode")},
                 {"SharedWithMailbox", SharedWithMailbox()},
-                {"Texts", texts}}
+                {"Texts", ScriptTexts("Calendar", "Mailbox", "AccessLevelLabel", "Remove", "AddShare")}}
             Dim json As String = New System.Web.Script.Serialization.JavaScriptSerializer().Serialize(options).Replace("</", "<\/")
             ClientScript.RegisterStartupScript(GetType(Calendar), "CalendarOptions", "var CalendarOptions = " & json & ";", True)
         End Sub

@@ -23,9 +23,7 @@ Namespace CylaTia.Clients.WebMail.Mondo
                 If mailUser = "" Then
                     ClientScript.RegisterStartupScript(GetType(Connections), "Refused", "alert('" & HttpUtility.JavaScriptStringEncode(uscToken.GetText("[ME_TXT-EnterMailUser]", False)) & "');", True)
                 Else
-                    Dim entry As String = mailUser & vbTab & Trim(Request.Form("txtResource"))
-                    Dim entries As String() = MailServer.MailboxList(Postoffice, Mailbox, "connections")
-                    If Not entries.Contains(entry) Then MailServer.WriteList(IO.Path.Combine(Postoffice, Mailbox, "connections.txt"), entries.Concat({entry}))
+                    MailServer.AddToList(IO.Path.Combine(Postoffice, Mailbox, "connections.txt"), mailUser & vbTab & Trim(Request.Form("txtResource")))
                 End If
             End If
             ClientScript.RegisterClientScriptBlock(GetType(Connections), "Remove", "var sRemove = '" & HttpUtility.JavaScriptStringEncode(uscToken.GetText("[ME_TXT-Remove]", False)) & "';", True)

@@ -53,10 +53,7 @@ Namespace CylaTia.Clients.WebMail
         ''' </summary>
         Protected Overrides Sub OnLoad(e As EventArgs)
             MyBase.OnLoad(e)
-            Dim texts As New Dictionary(Of String, String)
-            For Each token As String In {"CurrentPassword", "NewPassword", "ConfirmNewPassword", "ChangePassword"}
-                texts(token) = uscToken.GetText("[ME_TXT-" & token & "]", False)
-            Next
+            Dim texts As Dictionary(Of String, String) = ScriptTexts("CurrentPassword", "NewPassword", "ConfirmNewPassword", "ChangePassword")
             ClientScript.RegisterStartupScript(GetType(Login), "LoginTexts", "var LoginTexts = " & New System.Web.Script.Serialization.JavaScriptSerializer().Serialize(texts) & ";", True)
             If Not IsPostBack Then Return
             If Request.Form("ME_VALIDATIONTOKEN") <> CStr(Session("ME_VALIDATIONTOKEN")) Then

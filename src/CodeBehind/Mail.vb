@@ -71,9 +71,6 @@ Namespace CylaTia.Clients.WebMail
             txtSignatureText.Text = MailboxSetting("SignatureText")
         End Sub
 
-        ''' <summary>The language's texts the page's script shows, by their tokens' names.</summary>
-        Private Shared ReadOnly ScriptTokens As String() = {"Edit", "EnterSenderOrDomain", "Remove"}
-
         ''' <summary>
         ''' Hands the page's script the language's texts it shows (oMailTexts) and the
         ''' mailbox's settings of the fields that are no server controls (oMailSettings): the
@@ -81,7 +78,7 @@ Namespace CylaTia.Clients.WebMail
         ''' </summary>
         Private Sub RegisterScriptValues()
             Dim json As New System.Web.Script.Serialization.JavaScriptSerializer()
-            Dim texts As Dictionary(Of String, String) = ScriptTokens.ToDictionary(Function(name) name, Function(name) uscToken.GetText("[ME_TXT-" & name & "]", False))
+            Dim texts As Dictionary(Of String, String) = ScriptTexts("Edit", "EnterSenderOrDomain", "Remove")
             Dim settings As New Dictionary(Of String, Object) From {
                 {"ComposeFormat", MailboxSetting("ComposeFormat")}, {"NewWindow", MailboxSettingOn("NewWindow")},
                 {"AutoResponseStartTime", MailboxSetting("AutoResponseStartTime")}, {"AutoResponseFinishTime", MailboxSetting("AutoResponseFinishTime")}}

@@ -43,6 +43,11 @@ Namespace CylaTia.Clients.WebMail
             If item IsNot Nothing Then item.Selected = True
         End Sub
 
+        ''' <summary>The texts of the tokens (names without brackets) in the session's language, by name, for the page's script.</summary>
+        Protected Function ScriptTexts(ParamArray names As String()) As Dictionary(Of String, String)
+            Return names.ToDictionary(Function(name) name, Function(name) uscToken.GetText("[ME_TXT-" & name & "]", False))
+        End Function
+
         ''' <summary>The session's theme, as set at sign-in.</summary>
         Protected Function GetCurrentTheme() As String
             Return CStr(Session("THEME"))
