@@ -39,7 +39,7 @@ Public Class MailTests
         _site.Chromium.SignIn("mailtest", "Mail.aspx")
         Assert.Equal("none", _site.Chromium.Run("return $('#tblSpellcheck').css('display');"))
         Assert.Equal("none", _site.Chromium.Run("return $('#tblAddNewContact').css('display');"))
-        Assert.Equal(True, _site.Chromium.Run("return $('#chkNewWindow').is(':visible');"))
+        Assert.Equal(False, _site.Chromium.Run("return $('#chkNewWindow').is(':visible');"))
         Assert.Empty(_site.Chromium.Errors())
     End Sub
 
@@ -118,14 +118,5 @@ Public Class MailTests
         Assert.DoesNotContain("#Identity textarea').value = '';", page)
         Assert.DoesNotContain("function NewIdentity()", page)
         Assert.Contains("#IdentitiesList, #IdentityPropertiesDiv", page)
-    End Sub
-
-    <Fact>
-    Public Sub WritesTheScriptOfTheConfiguredEditor()
-        Dim page As String = MailPage("SelectedEditor=HTML")
-        Assert.Contains("<script type=""text/javascript"" src=""/Mondo/Scripts/HTMLEditor.js""></script>", page)
-        Assert.Contains("var sEditor = 'HTML';", page)
-        Assert.Contains("sText = HTMLEditor_GetValue('Identity');", page)
-        Assert.Contains("HTMLEditor_SetValue('Identity', sText);", page)
     End Sub
 End Class

@@ -8,23 +8,15 @@ Namespace CylaTia.WebMail
         Public Enum EditorSelection
             ''' <summary>The page's own text area, inside the editor's element.</summary>
             TextArea
-            ''' <summary>The client script library's HTML editor.</summary>
-            HTML
         End Enum
 
-        ''' <summary>The script tags that load the editor, under the application's path (ending in "/").</summary>
+        ''' <summary>The script tags that load the editor; the page's own text area needs none.</summary>
         Public Function Editor_ScriptIncludes(editor As EditorSelection, applicationPath As String) As String
-            If editor = EditorSelection.HTML Then
-                Return "<script type=""text/javascript"" src=""" & applicationPath & "Mondo/Scripts/HTMLEditor.js""></script>"
-            End If
             Return ""
         End Function
 
         ''' <summary>A script statement that puts the text of the editor in element elementId into the variable.</summary>
         Public Function Editor_GetValue(editor As EditorSelection, variable As String, elementId As String) As String
-            If editor = EditorSelection.HTML Then
-                Return variable & " = HTMLEditor_GetValue('" & elementId & "');"
-            End If
             Return variable & " = document.querySelector('#" & elementId & " textarea').value;"
         End Function
 
@@ -34,9 +26,6 @@ Namespace CylaTia.WebMail
         ''' </summary>
         Public Function Editor_SetValue(editor As EditorSelection, value As String, unused As String, elementId As String) As String
             If value = "" Then value = "''"
-            If editor = EditorSelection.HTML Then
-                Return "HTMLEditor_SetValue('" & elementId & "', " & value & ");"
-            End If
             Return "document.querySelector('#" & elementId & " textarea').value = " & value & ";"
         End Function
 
