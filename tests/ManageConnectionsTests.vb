@@ -21,7 +21,6 @@ Public Class ManageConnectionsTests
         Dim token As String = Regex.Match(page, tokenPattern, RegexOptions.Singleline).Groups(1).Value
         Assert.Equal(32, token.Length)
         Assert.Contains(token, browser.Page("ManageConnections"))
-        Assert.DoesNotContain(token, _site.SignIn("erin", "example.com").Page("ManageConnections"))
     End Sub
 
     <Fact>

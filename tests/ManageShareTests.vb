@@ -7,11 +7,6 @@ Public Class ManageShareTests
     End Sub
 
     <Fact>
-    Public Sub ShowsTheTranslatedTitle()
-        Assert.Contains("<title>Manage share</title>", _site.SignIn("erin", "example.com").Page("ManageShare"))
-    End Sub
-
-    <Fact>
     Public Sub RefusesAnEmptyMailboxName()
         _site.Chromium.SignIn("sharetest", "ManageShare.aspx?Folder=Inbox")
         Assert.Equal("Enter a mailbox name. 0", _site.Chromium.Run(

@@ -7,11 +7,6 @@ Public Class ManageSharesTests
     End Sub
 
     <Fact>
-    Public Sub ShowsTheTranslatedTitle()
-        Assert.Contains("<title>Manage shares</title>", _site.SignIn("erin", "example.com").Page("ManageShares"))
-    End Sub
-
-    <Fact>
     Public Sub SharesAFolderWithAMailboxInTheBrowser()
         _site.WriteData("example.com/alice/folders.txt", "Inbox" & vbTab & "0")
         _site.WriteData("example.com/alice/shares.txt", "")

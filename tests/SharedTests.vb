@@ -7,7 +7,9 @@ Public Class SharedTests
     End Sub
 
     <Fact>
-    Public Sub ShowsTheTranslatedTitle()
-        Assert.Contains("<title>Shared</title>", _site.SignIn("erin", "example.com").Page("Shared"))
+    Public Sub ShowsTheSharesAndConnectionsSectionsInTheBrowser()
+        _site.Chromium.SignIn("erin", "Shared.aspx")
+        Assert.Equal("Shared resources ManageShares.aspx|Connect to share ManageConnections.aspx", _site.Chromium.Run(
+            "return $('#_SharedResources, #_ConnectToShare').map(function () { return $(this).children('.options_form_caption').text() + ' ' + $(this).children('iframe').attr('src'); }).get().join('|');"))
     End Sub
 End Class
