@@ -14,7 +14,7 @@ export MONO_IOMAP=all
 rm -rf "$site" && mkdir -p "$site/run" && cp -r "$repo/site/." "$site/"
 cp "$repo/src/bin/Debug/net48/App.dll" "$site/bin/"
 mkdir -p "$site/Mondo/Scripts"
-cp /usr/share/javascript/jquery/jquery.min.js "$repo/stubs/WebMail.js" "$site/Mondo/Scripts/"
+cp /usr/share/javascript/jquery/jquery.min.js "$repo/stubs/WebMail.js" "$repo/stubs/FacebookSDK.js" "$site/Mondo/Scripts/"
 sed -i "s#key=\"MailServerFolder\" value=\"[^\"]*\"#key=\"MailServerFolder\" value=\"$mailserver\"#" "$site/web.config"
 
 cat > "$site/run/nginx.conf" <<CONF

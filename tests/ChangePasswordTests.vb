@@ -27,7 +27,7 @@ Public Class ChangePasswordTests
 
     <Fact>
     Public Sub TwoFactorAndFacebookSectionsFromTheSettings()
-        _site.WriteData("system.txt", "AllowTwoFactorAuthentication=1" & vbLf & "ShowFacebookLogin=1" & vbLf & "FaceBookAppId=12'34")
+        _site.WriteData("system.txt", "AllowTwoFactorAuthentication=1" & vbLf & "ShowFacebookLogin=1" & vbLf & "FaceBookAppId=12'34" & vbLf & "FacebookLibraryURL=/sdk.js?a&b")
         _site.WriteData("example.com/settings.txt", "FacebookLogin=1")
         _site.WriteData("example.com/cathy/settings.txt", String.Join(vbLf, "mailboxTwoFactorModel=TOTP", "mailboxTwoFactorAddressType=Email",
             "mailboxTwoFactorAddress=cathy@example.net", "mailboxTwoFactorQRCode=otpauth://totp/cathy?secret=AB&x=1", "AccessTokenBindingStatus=1"))
@@ -38,7 +38,7 @@ Public Class ChangePasswordTests
         Assert.Contains("name=""mailboxTwoFactorQRCode"" value=""otpauth://totp/cathy?secret=AB&amp;x=1""", page)
         Assert.Contains("<tr id=""trConnect""", page)
         Assert.Contains("appId: '12\u002734'", page)
-        Assert.Contains("src=""https://connect.facebook.net/en_US/sdk.js""", page)
+        Assert.Contains("src=""/sdk.js?a&amp;b""", page)
         Assert.Contains("var lAccessTokenBindingStatus = 1;", page)
         Assert.Contains("ShowBindingStatus(1);", page)
     End Sub
@@ -79,19 +79,37 @@ Public Class ChangePasswordTests
     End Sub
 
     <Fact>
-    Public Sub SavesTheTwoFactorFieldsAndRemovesTheFacebookBindingInTheBrowser()
-        _site.WriteData("system.txt", "AllowTwoFactorAuthentication=1" & vbLf & "ShowFacebookLogin=1")
-        _site.WriteData("example.com/cathy/settings.txt", "mailboxTwoFactorModel=TOTP" & vbLf & "AccessTokenBindingStatus=1")
+    Public Sub SavesTheTwoFactorFieldsInTheBrowser()
+        _site.WriteData("system.txt", "AllowTwoFactorAuthentication=1")
+        _site.WriteData("example.com/cathy/settings.txt", "mailboxTwoFactorModel=TOTP")
         Dim chromium As Chromium = _site.Chromium
         chromium.SignIn("cathy", "Options.aspx")
         chromium.Run("GoToOptionsSection('ChangePassword.aspx#Login');")
         chromium.WaitFor("var frame = document.getElementById('OptionsFrame').contentWindow; return /ChangePassword/.test(frame.location.pathname) && frame.document.readyState == 'complete' && frame.$('#NewPassword').length > 0;")
-        Assert.Equal("none", chromium.Run("var frame = document.getElementById('OptionsFrame').contentWindow; return frame.$('#trConnect').css('display');"))
-        chromium.Run("var frame = document.getElementById('OptionsFrame').contentWindow; frame.$('#mailboxTwoFactorModel').val('HOTP'); frame.$('#mailboxTwoFactorAddress').val('cathy@example.net'); frame.$('#btnRemove').click(); SaveOptions();")
-        Assert.Equal("none", chromium.Run("return document.getElementById('OptionsFrame').contentWindow.$('#trStatus').css('display');"))
+        chromium.Run("var frame = document.getElementById('OptionsFrame').contentWindow; frame.$('#mailboxTwoFactorModel').val('HOTP'); frame.$('#mailboxTwoFactorAddress').val('cathy@example.net'); SaveOptions();")
         Dim page As String = _site.SignIn("cathy", "example.com").Page("ChangePassword")
         Assert.Contains("name=""mailboxTwoFactorModel"" value=""HOTP""", page)
         Assert.Contains("name=""mailboxTwoFactorAddress"" value=""cathy@example.net""", page)
-        Assert.Contains("var lAccessTokenBindingStatus = 0;", page)
+    End Sub
+
+    <Fact>
+    Public Sub ConnectsAndRemovesTheFacebookBindingInTheBrowser()
+        _site.WriteData("system.txt", "ShowFacebookLogin=1" & vbLf & "FacebookLibraryURL=/Mondo/Scripts/FacebookSDK.js")
+        _site.WriteData("example.com/settings.txt", "FacebookLogin=1")
+        _site.WriteData("example.com/dora/settings.txt", "AccessTokenBindingStatus=0")
+        Dim chromium As Chromium = _site.Chromium
+        chromium.SignIn("dora", "ChangePassword.aspx")
+        Const rows As String = "return $('#trStatus').css('display') + ',' + $('#trConnect').css('display');"
+        Assert.Equal("none,table-row", chromium.Run(rows))
+        chromium.Run("$('#trConnect button').click();")
+        Assert.Equal("table-row,none", chromium.Run(rows))
+        chromium.Open("ChangePassword.aspx")
+        Assert.Equal("table-row,none", chromium.Run(rows))
+        chromium.Run("$('#btnRemove').click();")
+        Assert.Equal("none,table-row", chromium.Run(rows))
+        chromium.Run("$('#trConnect button').click();")
+        Assert.Equal("table-row,none", chromium.Run(rows))
+        Assert.Contains("AccessTokenBindingStatus=1", File.ReadAllText(Path.Combine(_site.MailServerFolder, "example.com/dora/settings.txt")))
+        Assert.Empty(chromium.Errors())
     End Sub
 End Class
