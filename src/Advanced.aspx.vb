@@ -651,7 +651,7 @@ Partial Class mondo_lang_sys_forms_advanced_aspx
         __w.Write("</label></b></td></tr></table></td></tr>" & vbCrLf & "                        <tr id=""trIMAPServer"" style=""display:none""><td class=""options_form_table_label"" style=""padding-left: 20px;""><div class=""options_form_label"">")
         __w.Write(uscToken.GetText("[ME_TXT-Server]", True))
         __w.Write(":</div></td><td><input id=""txtServerAddress"" type=""text"" class=""textfield"" value=""")
-        __w.Write(defaultCalDAVURL)
+        __w.Write(defaultIMAPServer)
         __w.Write("""/></td></tr>" & vbCrLf & "                        <tr id=""trIMAPPort"" style=""display:none""><td class=""options_form_table_label"" style=""padding-left: 20px;""><div class=""options_form_label"">")
         __w.Write(uscToken.GetText("[ME_TXT-Port]", True))
         __w.Write(":</div></td><td><input id=""txtPort"" type=""text"" style=""width:300px"" value=""")

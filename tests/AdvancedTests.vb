@@ -9,7 +9,7 @@ Public Class AdvancedTests
     <Fact>
     Public Sub ShowsEverySectionWithTheConfiguredImportValues()
         _site.WriteData("system.txt", "ProductVersion=11.2" & vbLf & "ShowEASManagement=1" & vbLf & "AllowImport=1" & vbLf &
-                        "CardDAVURL=https://dav.example.com/card" & vbLf & "CalDAVURL=https://dav.example.com/cal" & vbLf & "IMAPPort=143" & vbLf & "IMAPSSL=1")
+                        "CardDAVURL=https://dav.example.com/card" & vbLf & "CalDAVURL=https://dav.example.com/cal" & vbLf & "IMAPServer=imap.example.com" & vbLf & "IMAPPort=143" & vbLf & "IMAPSSL=1")
         Dim page As String = _site.SignIn("dave", "example.com").Page("Advanced")
         Assert.Matches("<title>\s*Advanced\s*</title>", page)
         Assert.Contains(">Enable mailbox spam filtering</label>", page)
@@ -24,6 +24,7 @@ Public Class AdvancedTests
         Assert.Contains("id=""txtUserName"" class=""textfield"" type=""text"" value=""dave@example.com""", page)
         Assert.Contains("id=""txtCardDAVURL"" class=""textfield"" type=""text"" value=""https://dav.example.com/card""", page)
         Assert.Contains("id=""txtCalDAVURL"" type=""text"" class=""textfield"" value=""https://dav.example.com/cal""", page)
+        Assert.Contains("id=""txtServerAddress"" type=""text"" class=""textfield"" value=""imap.example.com""", page)
         Assert.Contains("id=""txtPort"" type=""text"" style=""width:300px"" value=""143""", page)
         Assert.Contains("id=""chkUseSSL"" type=""checkbox"" style=""width:300px"" checked=""checked""", page)
         Assert.DoesNotContain("#DefaultOperator {display:none}", page)

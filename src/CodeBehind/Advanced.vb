@@ -25,6 +25,7 @@ Namespace CylaTia.Clients.WebMail
         Protected ImportFrameFooter As ASP.mondo_lang_controls_uscpageborder_end_ascx
         Protected defaultCardDAVURL As String
         Protected defaultCalDAVURL As String
+        Protected defaultIMAPServer As String
         Protected defaultIMAPPort As String
         Protected defaultIMAPSSL As String
 
@@ -39,6 +40,7 @@ Namespace CylaTia.Clients.WebMail
             MyBase.OnLoad(e)
             defaultCardDAVURL = MailServer.SystemSetting("CardDAVURL")
             defaultCalDAVURL = MailServer.SystemSetting("CalDAVURL")
+            defaultIMAPServer = MailServer.SystemSetting("IMAPServer")
             defaultIMAPPort = MailServer.SystemSetting("IMAPPort")
             defaultIMAPSSL = MailServer.SystemSetting("IMAPSSL")
         End Sub
