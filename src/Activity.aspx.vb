@@ -65,24 +65,20 @@ Namespace ASP
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControluscToken() As mondo_lang_controls_usclanguagetoken_ascx
-            Dim result As mondo_lang_controls_usclanguagetoken_ascx
             Dim tokenControl As New mondo_lang_controls_usclanguagetoken_ascx()
             ' The field is assigned here, before the page renders. The title and form render
             ' methods call uscToken.GetText and depend on it being set.
             Me.uscToken = tokenControl
             tokenControl.InitializeAsUserControl(Me.Page)
             tokenControl.ID = "uscToken"
-            result = tokenControl
-            Return result
+            Return tokenControl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControl__control3() As System.Web.UI.HtmlControls.HtmlTitle
-            Dim result As System.Web.UI.HtmlControls.HtmlTitle
             Dim titleControl As New System.Web.UI.HtmlControls.HtmlTitle()
             titleControl.SetRenderMethodDelegate(New System.Web.UI.RenderMethod(AddressOf Me.__Render__control3))
-            result = titleControl
-            Return result
+            Return titleControl
         End Function
 
         Private Sub __Render__control3(ByVal __w As System.Web.UI.HtmlTextWriter, ByVal parameterContainer As System.Web.UI.Control)
@@ -92,50 +88,41 @@ Namespace ASP
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControl__control4() As System.Web.UI.HtmlControls.HtmlMeta
-            Dim result As System.Web.UI.HtmlControls.HtmlMeta
             Dim metaControl As New System.Web.UI.HtmlControls.HtmlMeta()
             metaControl.Name = "ROBOTS"
             metaControl.Content = "NOINDEX,NOFOLLOW"
-            result = metaControl
-            Return result
+            Return metaControl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControl__control5() As System.Web.UI.HtmlControls.HtmlMeta
-            Dim result As System.Web.UI.HtmlControls.HtmlMeta
             Dim metaControl As New System.Web.UI.HtmlControls.HtmlMeta()
             ' The http-equiv attribute is written exactly as given here.
             CType(metaControl, System.Web.UI.IAttributeAccessor).SetAttribute("http-equiv", "content-type")
             metaControl.Content = "text/html;charset=UTF-8"
-            result = metaControl
-            Return result
+            Return metaControl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlUscStyleHeader1() As mondo_lang_controls_uscstyleheader_ascx
-            Dim result As mondo_lang_controls_uscstyleheader_ascx
             Dim styleHeader As New mondo_lang_controls_uscstyleheader_ascx()
             Me.UscStyleHeader1 = styleHeader
             styleHeader.InitializeAsUserControl(Me.Page)
             styleHeader.ID = "UscStyleHeader1"
-            result = styleHeader
-            Return result
+            Return styleHeader
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlScriptsInclude() As mondo_lang_controls_scriptsinclude_ascx
-            Dim result As mondo_lang_controls_scriptsinclude_ascx
             Dim scriptsControl As New mondo_lang_controls_scriptsinclude_ascx()
             Me.ScriptsInclude = scriptsControl
             scriptsControl.InitializeAsUserControl(Me.Page)
             scriptsControl.ID = "ScriptsInclude"
-            result = scriptsControl
-            Return result
+            Return scriptsControl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControl__control2() As System.Web.UI.HtmlControls.HtmlHead
-            Dim result As System.Web.UI.HtmlControls.HtmlHead
             Dim headControl As New System.Web.UI.HtmlControls.HtmlHead("head")
             Dim titleControl As System.Web.UI.HtmlControls.HtmlTitle = Me.__BuildControl__control3()
             Dim robotsMeta, contentTypeMeta As System.Web.UI.HtmlControls.HtmlMeta
@@ -153,8 +140,7 @@ Namespace ASP
             scriptsControl = Me.__BuildControlScriptsInclude()
             parser.AddParsedSubObject(scriptsControl)
             headControl.SetRenderMethodDelegate(New System.Web.UI.RenderMethod(AddressOf Me.__Render__control2))
-            result = headControl
-            Return result
+            Return headControl
         End Function
 
         Private Sub __Render__control2(ByVal __w As System.Web.UI.HtmlTextWriter, ByVal parameterContainer As System.Web.UI.Control)
@@ -181,7 +167,6 @@ Namespace ASP
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControloptEventsDay() As System.Web.UI.WebControls.DropDownList
-            Dim result As System.Web.UI.WebControls.DropDownList
             Dim dropDown As New System.Web.UI.WebControls.DropDownList()
             Me.optEventsDay = dropDown
             ' The skin is applied before the attributes below are set.
@@ -192,8 +177,7 @@ Namespace ASP
             CType(dropDown, System.Web.UI.IAttributeAccessor).SetAttribute("onchange", "document.getElementById('pageform').submit();")
             dropDown.ID = "optEventsDay"
             CType(dropDown, System.Web.UI.IAttributeAccessor).SetAttribute("style", "width:auto;")
-            result = dropDown
-            Return result
+            Return dropDown
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
@@ -206,7 +190,6 @@ Namespace ASP
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControl__control8() As System.Web.UI.DataBoundLiteralControl
-            Dim result As System.Web.UI.DataBoundLiteralControl
             ' Two static strings and one bound slot. Output is static 0, bound 0, static 1, giving
             ' "<tr><td>" + Event + "</td></tr>".
             Dim literal As New System.Web.UI.DataBoundLiteralControl(2, 1)
@@ -214,8 +197,7 @@ Namespace ASP
             literal.SetStaticString(0, vbCrLf & "                                                    <tr>" & vbCrLf & "                                                        <td>")
             literal.SetStaticString(1, "</td>" & vbCrLf & "                                                    </tr>" & vbCrLf & "                                                ")
             AddHandler literal.DataBinding, AddressOf Me.__DataBind__control8
-            result = literal
-            Return result
+            Return literal
         End Function
 
         Public Sub __DataBind__control8(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -237,14 +219,12 @@ Namespace ASP
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControl__control10() As System.Web.UI.DataBoundLiteralControl
-            Dim result As System.Web.UI.DataBoundLiteralControl
             Dim literal As New System.Web.UI.DataBoundLiteralControl(2, 1)
             literal.TemplateControl = Me
             literal.SetStaticString(0, vbCrLf & "                                                    <tr>" & vbCrLf & "                                                        <td>")
             literal.SetStaticString(1, "</td>" & vbCrLf & "                                                    </tr>" & vbCrLf & "                                                ")
             AddHandler literal.DataBinding, AddressOf Me.__DataBind__control10
-            result = literal
-            Return result
+            Return literal
         End Function
 
         ''' <summary>
@@ -274,7 +254,6 @@ Namespace ASP
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControllstEvents() As System.Web.UI.WebControls.Repeater
-            Dim result As System.Web.UI.WebControls.Repeater
             Dim repeaterControl As New System.Web.UI.WebControls.Repeater()
             Me.lstEvents = repeaterControl
             ' Header, item, alternating item and footer each get their own builder. The table
@@ -284,13 +263,11 @@ Namespace ASP
             repeaterControl.AlternatingItemTemplate = New System.Web.UI.CompiledTemplateBuilder(New System.Web.UI.BuildTemplateMethod(AddressOf Me.__BuildControl__control9))
             repeaterControl.FooterTemplate = New System.Web.UI.CompiledTemplateBuilder(New System.Web.UI.BuildTemplateMethod(AddressOf Me.__BuildControl__control11))
             repeaterControl.ID = "lstEvents"
-            result = repeaterControl
-            Return result
+            Return repeaterControl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlpageform() As System.Web.UI.HtmlControls.HtmlForm
-            Dim result As System.Web.UI.HtmlControls.HtmlForm
             Dim formControl As New System.Web.UI.HtmlControls.HtmlForm()
             Me.pageform = formControl
             ' This ID is referenced by the drop-down's onchange script.
@@ -304,8 +281,7 @@ Namespace ASP
             repeaterControl = Me.__BuildControllstEvents()
             parser.AddParsedSubObject(repeaterControl)
             formControl.SetRenderMethodDelegate(New System.Web.UI.RenderMethod(AddressOf Me.__Renderpageform))
-            result = formControl
-            Return result
+            Return formControl
         End Function
 
         Private Sub __Renderpageform(ByVal __w As System.Web.UI.HtmlTextWriter, ByVal parameterContainer As System.Web.UI.Control)
