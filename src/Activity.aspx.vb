@@ -128,7 +128,7 @@ Namespace ASP
             Dim robotsMeta, contentTypeMeta As System.Web.UI.HtmlControls.HtmlMeta
             Dim styleHeader As mondo_lang_controls_uscstyleheader_ascx
             Dim scriptsControl As mondo_lang_controls_scriptsinclude_ascx
-            Dim parser As System.Web.UI.IParserAccessor = CType(headControl, System.Web.UI.IParserAccessor)
+            Dim parser As System.Web.UI.IParserAccessor = headControl
             ' Insertion order fixes the child indexes used when the head is rendered.
             parser.AddParsedSubObject(titleControl)
             robotsMeta = Me.__BuildControl__control4()
@@ -182,7 +182,7 @@ Namespace ASP
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Sub __BuildControl__control6(ByVal __ctrl As System.Web.UI.Control)
-            Dim parser As System.Web.UI.IParserAccessor = CType(__ctrl, System.Web.UI.IParserAccessor)
+            Dim parser As System.Web.UI.IParserAccessor = __ctrl
             ' The header opens the table, and only the footer template closes it. Both must change
             ' together.
             parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "                                                    <table width=""100%"" class=""ActivityData"">" & vbCrLf & "                                                       " & vbCrLf & "                                                "))
@@ -213,7 +213,7 @@ Namespace ASP
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Sub __BuildControl__control7(ByVal __ctrl As System.Web.UI.Control)
             Dim literal As System.Web.UI.DataBoundLiteralControl = Me.__BuildControl__control8()
-            Dim parser As System.Web.UI.IParserAccessor = CType(__ctrl, System.Web.UI.IParserAccessor)
+            Dim parser As System.Web.UI.IParserAccessor = __ctrl
             parser.AddParsedSubObject(literal)
         End Sub
 
@@ -241,13 +241,13 @@ Namespace ASP
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Sub __BuildControl__control9(ByVal __ctrl As System.Web.UI.Control)
             Dim literal As System.Web.UI.DataBoundLiteralControl = Me.__BuildControl__control10()
-            Dim parser As System.Web.UI.IParserAccessor = CType(__ctrl, System.Web.UI.IParserAccessor)
+            Dim parser As System.Web.UI.IParserAccessor = __ctrl
             parser.AddParsedSubObject(literal)
         End Sub
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Sub __BuildControl__control11(ByVal __ctrl As System.Web.UI.Control)
-            Dim parser As System.Web.UI.IParserAccessor = CType(__ctrl, System.Web.UI.IParserAccessor)
+            Dim parser As System.Web.UI.IParserAccessor = __ctrl
             ' This closes the table opened by the header template.
             parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "                                                    </table>" & vbCrLf & "                                                "))
         End Sub
@@ -274,7 +274,7 @@ Namespace ASP
             formControl.ID = "pageform"
             Dim dropDown As System.Web.UI.WebControls.DropDownList = Me.__BuildControloptEventsDay()
             Dim repeaterControl As System.Web.UI.WebControls.Repeater
-            Dim parser As System.Web.UI.IParserAccessor = CType(formControl, System.Web.UI.IParserAccessor)
+            Dim parser As System.Web.UI.IParserAccessor = formControl
             ' The drop-down must be added before the repeater to stay at index 0 for the form
             ' render method.
             parser.AddParsedSubObject(dropDown)
@@ -307,7 +307,7 @@ Namespace ASP
             Dim tokenControl As mondo_lang_controls_usclanguagetoken_ascx = Me.__BuildControluscToken()
             Dim headControl As System.Web.UI.HtmlControls.HtmlHead
             Dim formControl As System.Web.UI.HtmlControls.HtmlForm
-            Dim parser As System.Web.UI.IParserAccessor = CType(__ctrl, System.Web.UI.IParserAccessor)
+            Dim parser As System.Web.UI.IParserAccessor = __ctrl
             ' The token control is added before any markup, so it exists in the tree before the
             ' head and form render methods call it.
             parser.AddParsedSubObject(tokenControl)

@@ -106,7 +106,7 @@ Partial Class mondo_lang_sys_forms_advanced_aspx
         Me.Head1 = __ctrl
         __ctrl.ID = "Head1"
         Dim __ctrl1 As System.Web.UI.HtmlControls.HtmlTitle = Me.__BuildControl__control2()
-        Dim __parser As System.Web.UI.IParserAccessor = CType(__ctrl, System.Web.UI.IParserAccessor)
+        Dim __parser As System.Web.UI.IParserAccessor = __ctrl
         __parser.AddParsedSubObject(__ctrl1)
         Dim __ctrl2 As System.Web.UI.HtmlControls.HtmlMeta = Me.__BuildControl__control3()
         __parser.AddParsedSubObject(__ctrl2)
@@ -328,7 +328,7 @@ Partial Class mondo_lang_sys_forms_advanced_aspx
         ' Culture is set before any child control is created, so the controls built below already
         ' see the page's culture.
         Me.InitializeCulture()
-        Dim __parser As System.Web.UI.IParserAccessor = CType(__ctrl, System.Web.UI.IParserAccessor)
+        Dim __parser As System.Web.UI.IParserAccessor = __ctrl
         ' uscToken is built first, so it is Controls(0). Every render method, including the title
         ' inside Head1, reads text through uscToken.GetText, so the field must be set before
         ' anything renders.

@@ -97,7 +97,7 @@ Namespace ASP
             Dim meta As System.Web.UI.HtmlControls.HtmlMeta
             Dim styleHeader As mondo_lang_controls_uscstyleheader_ascx
             Dim scripts As mondo_lang_controls_scriptsinclude_ascx
-            Dim parser As System.Web.UI.IParserAccessor = CType(head, System.Web.UI.IParserAccessor)
+            Dim parser As System.Web.UI.IParserAccessor = head
             parser.AddParsedSubObject(title)
             meta = Me.__BuildControl__control4()
             parser.AddParsedSubObject(meta)
@@ -213,7 +213,7 @@ Namespace ASP
             Dim publishingEnd As mondo_lang_controls_uscpageborder_end_ascx
             Dim permissionsStart As mondo_lang_controls_uscpageborder_start_ascx
             Dim permissionsEnd As mondo_lang_controls_uscpageborder_end_ascx
-            Dim parser As System.Web.UI.IParserAccessor = CType(form, System.Web.UI.IParserAccessor)
+            Dim parser As System.Web.UI.IParserAccessor = form
             parser.AddParsedSubObject(settingsHeader)
             startWorkDay = Me.__BuildControldlStartWorkDay()
             parser.AddParsedSubObject(startWorkDay)
@@ -292,7 +292,7 @@ Namespace ASP
             Dim tokenControl As mondo_lang_controls_usclanguagetoken_ascx = Me.__BuildControluscToken()
             Dim head As System.Web.UI.HtmlControls.HtmlHead
             Dim form As System.Web.UI.HtmlControls.HtmlForm
-            Dim parser As System.Web.UI.IParserAccessor = CType(__ctrl, System.Web.UI.IParserAccessor)
+            Dim parser As System.Web.UI.IParserAccessor = __ctrl
             parser.AddParsedSubObject(tokenControl)
             parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & vbCrLf & "<!DOCTYPE html PUBLIC ""-//W3C//DTD XHTML 1.0 Transitional//EN"" ""http://www.w3.org/TR/xhtml1/DTD/xhtml1-transitional.dtd"">" & vbCrLf & vbCrLf & "<html xmlns=""http://www.w3.org/1999/xhtml"" >" & vbCrLf))
             head = Me.__BuildControl__control2()

@@ -128,7 +128,7 @@ Public Class mondo_lang_sys_forms_general_aspx
         Dim metaControl As HtmlMeta
         Dim styleHeader As Global.ASP.mondo_lang_controls_uscstyleheader_ascx
         Dim scriptsControl As Global.ASP.mondo_lang_controls_scriptsinclude_ascx
-        Dim parser As IParserAccessor = CType(ctrl, IParserAccessor)
+        Dim parser As IParserAccessor = ctrl
         parser.AddParsedSubObject(titleControl)
         metaControl = Me.__BuildControl__control4()
         parser.AddParsedSubObject(metaControl)
@@ -379,7 +379,7 @@ Public Class mondo_lang_sys_forms_general_aspx
         Dim charSetList, timeZoneList, cultureList As DropDownList
         ' The order of AddParsedSubObject calls below sets the Controls(n) indices used by
         ' __Rendergeneralform. Keep the two in step.
-        Dim parser As IParserAccessor = CType(ctrl, IParserAccessor)
+        Dim parser As IParserAccessor = ctrl
         parser.AddParsedSubObject(accountHeader)
         defaultAddressList = Me.__BuildControldlDefaultAddress()
         parser.AddParsedSubObject(defaultAddressList)
@@ -590,7 +590,7 @@ Public Class mondo_lang_sys_forms_general_aspx
         Dim headControl As HtmlHead
         Dim fileUploadControl As Global.ASP.mondo_lang_controls_uscfileupload_ascx
         Dim formControl As HtmlForm
-        Dim parser As IParserAccessor = CType(__ctrl, IParserAccessor)
+        Dim parser As IParserAccessor = __ctrl
         parser.AddParsedSubObject(tokenControl)
         ' The doctype and opening html tag come after the token control. That control adds no
         ' markup before them here.

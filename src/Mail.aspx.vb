@@ -124,7 +124,7 @@ Public Class mondo_lang_sys_forms_mail_aspx
         Dim meta As System.Web.UI.HtmlControls.HtmlMeta
         Dim styleHeader As mondo_lang_controls_uscstyleheader_ascx
         Dim scripts As mondo_lang_controls_scriptsinclude_ascx
-        Dim parser As System.Web.UI.IParserAccessor = CType(ctrl, System.Web.UI.IParserAccessor)
+        Dim parser As System.Web.UI.IParserAccessor = ctrl
         parser.AddParsedSubObject(title)
         meta = Me.__BuildControl__control4()
         parser.AddParsedSubObject(meta)
@@ -627,7 +627,7 @@ Public Class mondo_lang_sys_forms_mail_aspx
         ' footer. 17 to 25 are the identity and signature frames, with txtIdentitySignatureText at
         ' 24. 26 to 29 are the email signature frames and fields, and 30 to 33 the whitelist and
         ' blacklist frames.
-        Dim parser As System.Web.UI.IParserAccessor = CType(ctrl, System.Web.UI.IParserAccessor)
+        Dim parser As System.Web.UI.IParserAccessor = ctrl
         ' The add order fixes the indices. A control inserted anywhere in this sequence shifts
         ' every later index in __Rendergenform.
         parser.AddParsedSubObject(ctlEditorFrameHeader)
@@ -923,7 +923,7 @@ Public Class mondo_lang_sys_forms_mail_aspx
         Dim languageToken As mondo_lang_controls_usclanguagetoken_ascx = Me.__BuildControluscToken()
         Dim head As System.Web.UI.HtmlControls.HtmlHead
         Dim form As System.Web.UI.HtmlControls.HtmlForm
-        Dim parser As System.Web.UI.IParserAccessor = CType(__ctrl, System.Web.UI.IParserAccessor)
+        Dim parser As System.Web.UI.IParserAccessor = __ctrl
         parser.AddParsedSubObject(languageToken)
         ' The markup around the head and form is fixed literal text. Only the head and form have
         ' render delegates.
