@@ -485,7 +485,7 @@ Public Class mondo_lang_sys_forms_mail_aspx
         ctrl.TextMode = System.Web.UI.WebControls.TextBoxMode.MultiLine
         ' Both signature text boxes use tab index 12. Browsers order equal tab indexes by their
         ' position in the document.
-        ctrl.TabIndex = CType(12, Short)
+        ctrl.TabIndex = 12
         Return ctrl
     End Function
 
@@ -530,7 +530,7 @@ Public Class mondo_lang_sys_forms_mail_aspx
         CType(ctrl, System.Web.UI.IAttributeAccessor).SetAttribute("style", "width:550px;height:150px;")
         CType(ctrl, System.Web.UI.IAttributeAccessor).SetAttribute("class", "sig_edit")
         ctrl.TextMode = System.Web.UI.WebControls.TextBoxMode.MultiLine
-        ctrl.TabIndex = CType(12, Short)
+        ctrl.TabIndex = 12
         Return ctrl
     End Function
 
